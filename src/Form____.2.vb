@@ -1,0 +1,89 @@
+Public Class Form項目追加
+    Public 初期指定種別 As Integer
+    ''' <summary>
+    ''' Stays -1 when the form closes without a choice, so the caller can tell a cancel from kind 0.
+    ''' </summary>
+    Public 命令種別 As Integer = -1
+    Private Sub Form項目追加_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim ボタン As Button
+        ' Kinds not listed here, such as 3 or 4, preselect text paste.
+        Select Case 初期指定種別
+            Case 0
+            ボタン = Buttonフォルダ
+
+        Case 1
+            ボタン = Button_文字貼付
+
+        Case 5
+            ボタン = Button選択貼付
+
+        Case 2
+            ボタン = Buttonコマンド
+
+        Case 6
+            ボタン = Buttonリンクファイル
+
+        Case 7
+            ボタン = Buttonリンクフォルダ
+        Case Else
+            ボタン = Button_文字貼付
+        End Select
+        マウスカーソル位置指定(ボタン)
+        ボタン.Select()
+
+    End Sub
+
+    Private Sub Form項目追加_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+        ' Letters match the labels beside the buttons: A=1, B=5, C=2, D=6, E=7, F=0. KeyPreview
+        ' routes keys here first.
+        Select Case Char.ToUpper(e.KeyChar)
+            Case "A"c
+                命令種別 = 1
+            Case "B"c
+                命令種別 = 5
+            Case "C"c
+                命令種別 = 2
+            Case "D"c
+                命令種別 = 6
+            Case "E"c
+                命令種別 = 7
+            Case "F"c
+                命令種別 = 0
+            ' Any other key closes the form as a cancel.
+            Case Else
+                命令種別 = -1
+        End Select
+        Me.Close()
+    End Sub
+
+    Private Sub Button_文字貼付_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_文字貼付.Click
+        Endrtn(1)
+    End Sub
+
+    Private Sub Buttonコマンド_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonコマンド.Click
+        Endrtn(2)
+    End Sub
+    Private Sub Button選択貼付_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button選択貼付.Click
+        Endrtn(5)
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonリンクフォルダ.Click
+        Endrtn(7)
+    End Sub
+    Private Sub Buttonフォルダ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonフォルダ.Click
+        Endrtn(0)
+    End Sub
+    Private Sub Buttonファイルリンク_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonリンクファイル.Click
+        Endrtn(6)
+    End Sub
+
+    ''' <summary>
+    ''' The result is set before closing so the caller reads it after the dialog returns.
+    ''' </summary>
+    Private Sub Endrtn(ByVal 種別 As Integer)
+
+        命令種別 = 種別
+        Me.Close()
+    End Sub
+
+End Class
