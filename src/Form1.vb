@@ -115,9 +115,12 @@ Public Class Form1
         Dim p As Process = Process.GetCurrentProcess
         MyProcessID = p.Id
         Command_Line = ""
+        KeyNames = New Classキー名リスト
+        変文辞書 = New Hashtable
+        フォルダ毎記憶 = New Cフォルダ毎記憶
         HotKeyOn()
         基本Dir設定()
-        Process辞書 = New C辞書(IO.Path.Combine(基本Dir, "_process\_FolderList.txt"))
+        Process辞書 = New C辞書(IO.Path.Combine(基本Dir, Profolder & "\_FolderList.txt"))
         Process辞書.read()
         PasteMenu.ContextMenuStrip.ContextIni()
         timerKini()
@@ -183,6 +186,7 @@ Public Class Form1
         ' The packed value keeps the modifier flags in its low 16 bits and the virtual key in its
         ' high 16 bits, which is the layout WM_HOTKEY puts in lParam. For example, Ctrl+Shift+A is
         ' (&H41 << 16) Or 6, which is &H410006.
+        ホットキー識別 = New IntPtr(((My.Settings.key_Hot And Keys.KeyCode) << 16) Or getHotModifier(My.Settings.key_Hot))
         RegisterHotKey(Me.Handle, ホットキーのID, ホットキー識別.ToInt32 And &HFFFF, ホットキー識別.ToInt32 >> 16)
     End Sub
     Sub HotKeyOff()

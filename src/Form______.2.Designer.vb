@@ -129,7 +129,7 @@ Partial Class Form変文一括入力
     Friend WithEvents OpenFileDialog1 As OpenFileDialog
     Friend WithEvents FolderBrowserDialog1 As FolderBrowserDialog
     Friend WithEvents Button_Cancel As Button
-    Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents E編集ToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents Button編集 As Button
     Friend WithEvents VCheckAllToolStripMenuItem As ToolStripMenuItem

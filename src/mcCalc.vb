@@ -1,0 +1,5 @@
+Public Class mcCalc
+    Public Function evaluate(ByVal expr As String) As Double
+        Return 0
+    End Function
+End Class
