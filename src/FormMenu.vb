@@ -1130,7 +1130,7 @@ Public Class FormMenu
     'ショートカットを作成
     objShortcut.Save()
     '解放
-    System.Runtime.InteropServices.Marshal.ReleaseComObject(objShortcut)
+    If System.Runtime.InteropServices.Marshal.IsComObject(objShortcut) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objShortcut)
   End Sub
 
   Public Sub DragDromSubURL(ByVal e As System.Windows.Forms.DragEventArgs)
