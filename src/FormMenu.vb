@@ -513,7 +513,8 @@ Public Class FormMenu
     watcher.Path = 監視folder
 
     '監視するディレクトリ内にあるファイルの変更、作成、削除のすべてのイベントを検知する
-    watcher.NotifyFilter = (System.IO.NotifyFilters.LastWrite Or System.IO.NotifyFilters.LastAccess Or _
+    ' LastAccess is not watched: reading a subfolder (_Ctrl etc. in watcher_Changed) would signal again, endlessly.
+    watcher.NotifyFilter = (System.IO.NotifyFilters.LastWrite Or _
                 System.IO.NotifyFilters.FileName Or System.IO.NotifyFilters.DirectoryName)
     watcher.Filter = ""
 
