@@ -10,6 +10,7 @@ Public Class ContextMenuTests
 
     Private ReadOnly base As String = Path.Combine(Path.GetTempPath(), "ccm" & Guid.NewGuid.ToString("N"))
     Private fm As FormMenu
+    Private saved As String
 
     Private Sub Item(rel As String, Optional content As String = Nothing)
         Dim p = Path.Combine(base, rel)
@@ -17,14 +18,14 @@ Public Class ContextMenuTests
         File.WriteAllText(p, If(content, "%hit=" & Path.GetFileName(p)))
     End Sub
 
-    ''' <summary>Sets up the program's globals as Form1_Load does (without the hotkey) and opens a menu on base.</summary>
+    ''' <summary>Loads Form1 (once), then takes base as the menu folder as Form1_Load does, and opens a menu on it.</summary>
     Private Sub Open()
         Directory.CreateDirectory(base)
         Ui.Run(Sub()
+                   PasteMenu.My.MyProject.Forms.Form1.Show()
+                   saved = Module1.基本Dir
                    Module1.基本Dir = base
-                   Module1.KeyNames = New Classキー名リスト
-                   Module1.変文辞書 = New Hashtable
-                   Module1.フォルダ毎記憶 = New Cフォルダ毎記憶
+                   Module1.変文辞書.Clear()
                    CM.ContextIni()
                    fm = New FormMenu
                    fm.Show()
@@ -49,7 +50,11 @@ Public Class ContextMenuTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If fm IsNot Nothing Then Ui.Run(Sub() fm.Close())
+        If fm IsNot Nothing Then Ui.Run(Sub()
+                                            fm.Close()
+                                            Module1.基本Dir = saved
+                                            CM.ContextIni()
+                                        End Sub)
         Directory.Delete(base, True)
     End Sub
 
