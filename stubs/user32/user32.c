@@ -7,7 +7,6 @@
  * ("_SWF_PostMessageAtom", data {hwnd, message, wParam, lParam}). */
 #define _GNU_SOURCE   /* struct ucred */
 #include <X11/Xlib.h>
-#include <X11/Xatom.h>
 #include <X11/keysym.h>
 #include <X11/extensions/XTest.h>
 #include <X11/extensions/XRes.h>
@@ -70,6 +69,7 @@ static Window client(Window w) {
 }
 static int text(Window w, const char *name, char *buf, int max) {
     unsigned char *v = NULL; unsigned long n = 0;
+    if (max > 0) buf[0] = 0;
     if (max <= 0 || !(w = client(w)) || !find(w, atom(d, name), &v, &n)) return 0;
     if ((int)n >= max) n = max - 1;
     memcpy(buf, v, n); buf[n] = 0;
@@ -161,6 +161,7 @@ int GetWindowThreadProcessId(long hwnd, int *pid) {
 int GetClassName(long hwnd, char *buf, int max) {
     char s[256];
     int n, k;
+    if (max > 0) buf[0] = 0;
     if (!dpy() || max <= 0 || !(n = text(hwnd, "WM_CLASS", s, sizeof s))) return 0;
     k = strlen(s) + 1;
     k = k < n ? k : 0;
@@ -169,9 +170,10 @@ int GetClassName(long hwnd, char *buf, int max) {
 }
 
 int GetWindowText(long hwnd, char *buf, int max) {
+    int n;
     if (!dpy()) return 0;
-    if (max > 0) buf[0] = 0;
-    return text(hwnd, "_NET_WM_NAME", buf, max) ? strlen(buf) : text(hwnd, "WM_NAME", buf, max);
+    n = text(hwnd, "_NET_WM_NAME", buf, max);
+    return n ? n : text(hwnd, "WM_NAME", buf, max);
 }
 
 void keybd_event(unsigned char vk, unsigned char scan, int flags, long extra) {
@@ -237,6 +239,8 @@ static void *watch(void *unused) {
     for (;;) {
         XNextEvent(hk, &e);
         if (e.type != KeyPress) continue;
+        /* The grab ends at once, so the releases that follow reach the focused window, as on Windows. */
+        XUngrabKeyboard(hk, e.xkey.time);
         memset(&m, 0, sizeof m);
         pthread_mutex_lock(&mu);
         for (i = 0; i < nhot; i++)
