@@ -753,6 +753,7 @@ Public Class Form変文一括入力
 
     Private Sub NumericUpDown_ValueChanged(sender As Object, e As EventArgs)
         Dim ns As NumericUpDown = CType(sender, NumericUpDown)
+        ns.Text = ns.Value.ToString() ' ValueChanged comes before Text follows Value.
         A更新()
 
     End Sub

@@ -1,0 +1,92 @@
+Public Class BatchInputTests
+    Private Shared ReadOnly Item As String = IO.Path.Combine(IO.Path.GetTempPath(), "BatchInputTests.c.pmen")
+
+    ''' <summary>Runs script ("~" for line breaks) as the menu runs a .c.pmen item; answer drives its `?` dialog.</summary>
+    Private Shared Function Run(script As String, answer As Action(Of Form変文一括入力)) As Form変文一括入力
+        Dim shown As Form変文一括入力 = Nothing
+        Ui.Boxes.Clear()
+        IO.File.WriteAllText(Item, script.Replace("~", vbCrLf))
+        Ui.WhenShown(Of Form変文一括入力)(Sub(f)
+                                           shown = f
+                                           answer(f)
+                                       End Sub)
+        Ui.Run(Sub()
+                   ' Set up as Form1_Load does.
+                   If Module1.変文辞書 Is Nothing Then Module1.変文辞書 = New Hashtable
+                   If Module1.Process辞書 Is Nothing Then Module1.Process辞書 = New C辞書(Item & ".txt")
+                   Module1.変文辞書.Clear()
+                   Call New FormMenu().Path実行(Item)
+               End Sub)
+        Return shown
+    End Function
+
+    Private Shared Function V(name As String) As String
+        Return CStr(Module1.変文辞書(name))
+    End Function
+
+    <Fact>
+    Public Sub EveryKindOfRowAndItem()
+        Dim f = Run("?Job{~Name=T:Taro~Opt=V:on|S:-v |T:1~Col=C:red'warm,blue~Lst=L:one,two~Grp=R:a,b~" &
+                    "Day=D:yyyy-MM-dd~Num=N:3~Fix=:x|\s|'note|U:http://example.com|B:color~" &
+                    "%Sum=[%Name]+[%Num]~?[%Sum]/[%Col]~}",
+                    Sub(d)
+                        d.Controls("C0").Text = "Jiro"
+                        CType(d.Controls("C5"), ListBox).SelectedIndex = 1
+                        CType(CType(d.Controls("C6"), GroupBox).Controls(1), RadioButton).Checked = True
+                        CType(d.Controls("C7"), DateTimePicker).Value = New Date(2024, 5, 6)
+                        CType(d.Controls("C8"), NumericUpDown).Value = 5
+                        d.ButtonOK.PerformClick()
+                    End Sub)
+        Assert.Equal({"Jiro", "-v 1", "red", "two", "b", "2024-05-06", "5", "x ", "Jiro+5"},
+                     {V("Name"), V("Opt"), V("Col"), V("Lst"), V("Grp"), V("Day"), V("Num"), V("Fix"), V("Sum")})
+        Assert.Equal("Jiro+5/red", f.結果)
+        Assert.False(中断指示)
+        Assert.Empty(Ui.Boxes)
+    End Sub
+
+    <Fact>
+    Public Sub RowRules()
+        ' A check box turned off drops the rest of its row; ' and space rows join the A row above;
+        ' an A row follows the values it refers to.
+        Dim aText As String = Nothing
+        Run("?R{~Opt=V:on|S:-v |T:1~J=T:x~'K|T:y~ T:z~B=A:[%J]!~}",
+            Sub(d)
+                CType(d.Controls("C0"), CheckBox).Checked = False
+                d.Controls("C3").Text = "w"
+                aText = d.Controls("C6").Text
+                d.ButtonOK.PerformClick()
+            End Sub)
+        Assert.Equal({"", "wyz", "y", "wyz!", "wyz!"}, {V("Opt"), V("J"), V("K"), V("B"), aText})
+    End Sub
+
+    <Fact>
+    Public Sub CancelStopsTheScript()
+        Run("?R{~J=T:x~}~%After=1", Sub(d) d.Button_Cancel.PerformClick())
+        Assert.True(中断指示)
+        Assert.False(Module1.変文辞書.ContainsKey("After"))
+    End Sub
+
+    <Fact>
+    Public Sub ButtonAppendsOrReplaces()
+        ' "\s_add" appends the function's value after a space; no rule replaces the text.
+        Run("@f{~return:x~}~?R{~J=T:one|B:@f,\s_add~K=T:one|B:@f~}",
+            Sub(d)
+                CType(d.Controls("C1"), Button).PerformClick()
+                CType(d.Controls("C3"), Button).PerformClick()
+                d.ButtonOK.PerformClick()
+            End Sub)
+        Assert.Equal({"one x", "x"}, {V("J"), V("K")})
+    End Sub
+
+    <Fact>
+    Public Sub EditButtonRunsTheEditedItemAgain()
+        Ui.WhenShown(Of Form編集入力)(Sub(f)
+                                      f.TextBox内容.Text = f.TextBox内容.Text.Replace("one", "two")
+                                      Ui.WhenShown(Of Form変文一括入力)(Sub(g) g.ButtonOK.PerformClick())
+                                      f.Button適用.PerformClick()
+                                  End Sub)
+        Run("?R{~J=T:one~}", Sub(d) d.BeginInvoke(New MethodInvoker(AddressOf d.Button編集.PerformClick)))
+        Assert.Equal("two", V("J"))
+        Assert.Empty(Ui.Boxes)
+    End Sub
+End Class
