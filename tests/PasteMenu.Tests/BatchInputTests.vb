@@ -1,4 +1,11 @@
 Public Class BatchInputTests
+    Implements IDisposable
+
+    ' Cancel and P実行sub's rerun leave the stop flag set; later tests expect it clear.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        中断指示 = False
+    End Sub
+
     Private Shared ReadOnly Item As String = IO.Path.Combine(IO.Path.GetTempPath(), "BatchInputTests.c.pmen")
 
     ''' <summary>Runs script ("~" for line breaks) as the menu runs a .c.pmen item; answer drives its `?` dialog.</summary>
@@ -11,9 +18,7 @@ Public Class BatchInputTests
                                            answer(f)
                                        End Sub)
         Ui.Run(Sub()
-                   ' Set up as Form1_Load does.
-                   If Module1.変文辞書 Is Nothing Then Module1.変文辞書 = New Hashtable
-                   If Module1.Process辞書 Is Nothing Then Module1.Process辞書 = New C辞書(Item & ".txt")
+                   PasteMenu.My.MyProject.Forms.Form1.Show()
                    Module1.変文辞書.Clear()
                    Call New FormMenu().Path実行(Item)
                End Sub)
@@ -28,17 +33,18 @@ Public Class BatchInputTests
     Public Sub EveryKindOfRowAndItem()
         Dim f = Run("?Job{~Name=T:Taro~Opt=V:on|S:-v |T:1~Col=C:red'warm,blue~Lst=L:one,two~Grp=R:a,b~" &
                     "Day=D:yyyy-MM-dd~Num=N:3~Fix=:x|\s|'note|U:http://example.com|B:color~" &
-                    "%Sum=[%Name]+[%Num]~?[%Sum]/[%Col]~}",
+                    "%Sum=[%Name]+[%Num]~Era=D:和暦ggyy年~?[%Sum]/[%Col]~}",
                     Sub(d)
                         d.Controls("C0").Text = "Jiro"
                         CType(d.Controls("C5"), ListBox).SelectedIndex = 1
                         CType(CType(d.Controls("C6"), GroupBox).Controls(1), RadioButton).Checked = True
                         CType(d.Controls("C7"), DateTimePicker).Value = New Date(2024, 5, 6)
+                        CType(d.Controls("C15"), DateTimePicker).Value = New Date(2019, 5, 6)
                         CType(d.Controls("C8"), NumericUpDown).Value = 5
                         d.ButtonOK.PerformClick()
                     End Sub)
-        Assert.Equal({"Jiro", "-v 1", "red", "two", "b", "2024-05-06", "5", "x ", "Jiro+5"},
-                     {V("Name"), V("Opt"), V("Col"), V("Lst"), V("Grp"), V("Day"), V("Num"), V("Fix"), V("Sum")})
+        Assert.Equal({"Jiro", "-v 1", "red", "two", "b", "2024-05-06", "5", "x ", "Jiro+5", "令和01年"},
+                     {V("Name"), V("Opt"), V("Col"), V("Lst"), V("Grp"), V("Day"), V("Num"), V("Fix"), V("Sum"), V("Era")})
         Assert.Equal("Jiro+5/red", f.結果)
         Assert.False(中断指示)
         Assert.Empty(Ui.Boxes)
