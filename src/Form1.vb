@@ -81,6 +81,7 @@ Public Class Form1
         ' the sent keystroke is not caught again as a hotkey. It is registered again afterwards.
         Call HotKeyOff()
         keyString = keyDataToKeyName(My.Settings.key_Hot)
+        ForeGround済み = False
         If 呼び出し元をForeGround() Then
             Call KeyCmds(keyString)
         End If
