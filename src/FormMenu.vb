@@ -187,6 +187,16 @@ Public Class FormMenu
 
     End Select
 
+    ' Mono's ListBox does its type-ahead only on an unhandled KeyDown, so the key's item is selected here.
+    ' Selecting it again raises SelectedIndexChanged as Windows' type-ahead does; a key without
+    ' an item must not leave PushedA_Z set for the next hover.
+    If PushedA_Z Then
+      Dim ix As Integer = ListBox1.FindString(ChrW(e.KeyCode - If(e.KeyCode >= Keys.NumPad0, 48, 0)), ListBox1.SelectedIndex)
+      If ix = ListBox1.SelectedIndex Then ListBox1.SelectedIndex = -1
+      If ix >= 0 Then ListBox1.SelectedIndex = ix
+      PushedA_Z = False
+    End If
+
     e.Handled = b
 
   End Sub
