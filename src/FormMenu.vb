@@ -678,7 +678,7 @@ Public Class FormMenu
     If r = "" Then
       title = "○"
     Else
-      Dim vec As String() = Split(r, "\")
+      Dim vec As String() = r.Split("\"c, "/"c)
       Dim j As Integer = vec.Length - 1
       Dim n As String = ChrW(&H2160 + j)
       Dim fn As New FileName分解(表示Dir, True)
