@@ -187,6 +187,16 @@ Public Class FormMenu
 
     End Select
 
+    ' Mono's ListBox does its type-ahead only on an unhandled KeyDown, so the key's item is selected here.
+    ' Selecting it again raises SelectedIndexChanged as Windows' type-ahead does; a key without
+    ' an item must not leave PushedA_Z set for the next hover.
+    If PushedA_Z Then
+      Dim ix As Integer = ListBox1.FindString(ChrW(e.KeyCode - If(e.KeyCode >= Keys.NumPad0, 48, 0)), ListBox1.SelectedIndex)
+      If ix = ListBox1.SelectedIndex Then ListBox1.SelectedIndex = -1
+      If ix >= 0 Then ListBox1.SelectedIndex = ix
+      PushedA_Z = False
+    End If
+
     e.Handled = b
 
   End Sub
@@ -668,7 +678,7 @@ Public Class FormMenu
     If r = "" Then
       title = "○"
     Else
-      Dim vec As String() = Split(r, "\")
+      Dim vec As String() = r.Split("\"c, "/"c)
       Dim j As Integer = vec.Length - 1
       Dim n As String = ChrW(&H2160 + j)
       Dim fn As New FileName分解(表示Dir, True)
