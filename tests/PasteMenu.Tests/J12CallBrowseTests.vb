@@ -93,9 +93,8 @@ Public Class J12CallBrowseTests
         Assert.Equal("pasted", t.Text)
         ModuleApiTests.Focus(Ui.Run(Function() Menu.Handle))
         ModuleApiTests.Xdo("key ctrl+shift+m")
-        Ui.Pump(1000)
+        Assert.True(Ui.PumpUntil(Function() keys.Contains(Windows.Forms.Keys.M Or Windows.Forms.Keys.Control Or Windows.Forms.Keys.Shift)))
         Assert.Same(caller, Ui.Run(Function() Form.ActiveForm))
-        Assert.Contains(Windows.Forms.Keys.M Or Windows.Forms.Keys.Control Or Windows.Forms.Keys.Shift, keys)
         ' A second start with an item path runs the item in this instance.
         Dim e As New StartupNextInstanceEventArgs(New ReadOnlyCollection(Of String)({Path.Combine(base, "A Alpha.c.pmen")}), False)
         Ui.Run(Sub() GetType(WindowsFormsApplicationBase).GetMethod("OnStartupNextInstance", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(PasteMenu.My.MyProject.Application, {e}))

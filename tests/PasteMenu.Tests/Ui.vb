@@ -72,6 +72,16 @@ Public Module Ui
             End Sub)
     End Sub
 
+    ''' <summary>Pumps messages until done() holds on the UI thread, for ms milliseconds at most.</summary>
+    Public Function PumpUntil(done As Func(Of Boolean), Optional ms As Integer = 5000) As Boolean
+        Dim until = Date.Now.AddMilliseconds(ms)
+        While Date.Now < until
+            If Run(done) Then Return True
+            Pump(50)
+        End While
+        Return Run(done)
+    End Function
+
     Private Sub Watch(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible Then Continue For
