@@ -252,6 +252,11 @@ Public Class Form1
             .ShowDialog()
             ' Settings are saved however the dialog was closed.
             My.Settings.Save()
+            ' Mono's Binding does not follow My.Settings' PropertyChanged, so the open menus read
+            ' MenuFont and Menu行高 again.
+            For Each m In Application.OpenForms.OfType(Of FormMenu)()
+                For Each b As Binding In m.ListBox1.DataBindings : b.ReadValue() : Next
+            Next
             If .MenuFolderを変更した Then
                 基本Dir設定()
                 fmMenu.フォルダ読み込み(基本Dir)
