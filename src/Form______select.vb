@@ -14,7 +14,6 @@ Public Class Form_ウィンドゥselect
 
     Private Sub Form_CaptionSwitch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ComboBox項目名.Text = 項目名
         TextBox_title.Text = 対象タイトル
 
         辞書path = System.IO.Path.Combine(表示dir, "_title-switch.txt")
@@ -22,6 +21,7 @@ Public Class Form_ウィンドゥselect
         Button_登録リスト.Visible = System.IO.File.Exists(辞書path)
         辞書 = New C_辞書(辞書path)
         辞書.read()
+        ComboBox項目名.Text = 項目名
 
         登録名初期化()
 
@@ -57,7 +57,7 @@ Public Class Form_ウィンドゥselect
 
     Private Sub ComboBox項目名_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox項目名.SelectedIndexChanged
         ' CanFocus is False until the form is shown, so selections made while loading skip the
-        ' check.
+        ' check; Mono reports True in Load, so Load selects the item only once 辞書 is read.
         If ComboBox項目名.CanFocus Then
             登録済調査()
         End If
