@@ -13,7 +13,10 @@ Public Class Form_TitleList
         辞書 = New C_辞書(辞書path)
         辞書.read()
         Dim DTtable = Me.DataSet1.DT_tableSwitch
+        ' Mono's DataGridView drops rows added to its bound table, so it is bound again after the fill.
+        DataGridView1.DataSource = Nothing
         辞書.FillTable(DTtable)
+        DataGridView1.DataSource = DTtableSwitchBindingSource
     End Sub
 
     ''' <summary>
