@@ -259,6 +259,8 @@ Public Class Form1
             Next
             If .MenuFolderを変更した Then
                 基本Dir設定()
+                Process辞書 = New C辞書(IO.Path.Combine(基本Dir, Profolder & "\_FolderList.txt"))
+                Process辞書.read()
                 fmMenu.フォルダ読み込み(基本Dir)
             End If
         End With
