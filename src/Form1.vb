@@ -253,8 +253,15 @@ Public Class Form1
             .ShowDialog()
             ' Settings are saved however the dialog was closed.
             My.Settings.Save()
+            ' Mono's Binding does not follow My.Settings' PropertyChanged, so the open menus read
+            ' MenuFont and Menu行高 again.
+            For Each m In Application.OpenForms.OfType(Of FormMenu)()
+                For Each b As Binding In m.ListBox1.DataBindings : b.ReadValue() : Next
+            Next
             If .MenuFolderを変更した Then
                 基本Dir設定()
+                Process辞書 = New C辞書(IO.Path.Combine(基本Dir, Profolder & "\_FolderList.txt"))
+                Process辞書.read()
                 fmMenu.フォルダ読み込み(基本Dir)
             End If
         End With
@@ -364,6 +371,8 @@ Public Class Form1
     End Sub
 
     Private Sub Setting設定ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Setting設定ToolStripMenuItem.Click
+        ' Before the first call no menu exists to place the dialog beside; the base menu opens first.
+        If ACTIVE_menu Is Nothing Then M管理.Menuアクティブ化(基本Dir)
         基本設定(ACTIVE_menu)
     End Sub
 
