@@ -371,8 +371,6 @@ Public Class Form1
     End Sub
 
     Private Sub Setting設定ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Setting設定ToolStripMenuItem.Click
-        ' Before the first call no menu exists to place the dialog beside; the base menu opens first.
-        If ACTIVE_menu Is Nothing Then M管理.Menuアクティブ化(基本Dir)
         基本設定(ACTIVE_menu)
     End Sub
 
