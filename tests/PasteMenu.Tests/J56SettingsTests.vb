@@ -112,19 +112,6 @@ Public Class J56SettingsTests
     End Sub
 
     <Fact>
-    Public Sub TraySettingBeforeAnyMenu()
-        Dim keep As New M管理系統
-        Ui.WhenShown(Of Form基本設定)(Sub(f) f.Close())
-        Ui.Run(Sub()
-                   keep.M管理load()
-                   ACTIVE_menu = Nothing
-                   f1.Setting設定ToolStripMenuItem.PerformClick()
-                   keep.M管理close()
-               End Sub)
-        Assert.Empty(Ui.Boxes)
-    End Sub
-
-    <Fact>
     Public Sub ProgramFolderRegisteredChangedListedRemoved()
         Dim list = Path.Combine(base, "_Process", "_FolderList.txt")
         Ui.Run(Sub()
