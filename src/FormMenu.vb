@@ -1401,17 +1401,17 @@ Public Class FormMenu
       Case 0
         フォルダ作成()
       Case Else
-        txt編集("", nowIX)
+        txt編集("作成", nowIX)
     End Select
   End Sub
 
 
   Private Sub txt変更()
-    txt編集("", 1)
+    txt編集("変更", 1)
   End Sub
 
   Private Sub txt削除()
-    txt編集("", 1)
+    txt編集("削除", 1)
   End Sub
 
   Private Sub txt編集(ByVal 処理種別 As String, Optional ByVal txt種別 As Integer = 1)
