@@ -1199,8 +1199,8 @@ Public Class FormMenu
     Dim killMsg As String = ""
     If System.Windows.Forms.Clipboard.ContainsFileDropList Then
       Dim eff As Integer = クリップタイプ()
-      Dim fileList As System.Collections.Specialized.StringCollection = _
-                      System.Windows.Forms.Clipboard.GetFileDropList
+      Dim fileList As New System.Collections.Specialized.StringCollection ' Mono's GetFileDropList throws on the String() that SetFileクリップ stores
+      fileList.AddRange(CType(System.Windows.Forms.Clipboard.GetData(DataFormats.FileDrop), String()))
       Dim i As Integer
       Dim sour As String
       Dim dest As String
@@ -1308,6 +1308,7 @@ Public Class FormMenu
     Dim temp(3) As Byte
 
     imo = My.Computer.Clipboard.GetData("Preferred DropEffect")
+    imo.Position = 0 ' Mono hands back the stream SetFileクリップ wrote, left at its end
     imo.Read(temp, 0, temp.Length)
     Return temp(0)
   End Function
