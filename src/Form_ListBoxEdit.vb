@@ -14,6 +14,7 @@ Public Class Form_ListBoxEdit
 
         Dim rowstr As String() = Split(リストdata, vbCrLf)
         dt = DataSet1.DT_listbox
+        DataGridView1.AllowUserToAddRows = False ' Mono's grid shows the last row bound under its new row as that new row
         ' Cleared first so a rebuild after paste or insert does not append to the old rows.
         dt.Clear()
 
@@ -28,6 +29,7 @@ Public Class Form_ListBoxEdit
 
             dt.Rows.Add(dr)
         Next
+        DataGridView1.AllowUserToAddRows = True
         ' Client width is the row header, the three columns, a vertical scroll bar and 8 pixels,
         ' e.g. 40 + 60 + 50 + 65 + 17 + 8 = 240. Height is kept.
         Dim wt As Integer
@@ -83,6 +85,11 @@ Public Class Form_ListBoxEdit
 
     Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
 
+    End Sub
+
+    Private Sub DataGridView1_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles DataGridView1.CellBeginEdit
+        ' Mono's grid begins an edit on Ctrl+letter too, before KeyDown runs the row commands below.
+        e.Cancel = (Control.ModifierKeys And Keys.Control) = Keys.Control
     End Sub
 
     Private Sub DataGridView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyDown
@@ -190,10 +197,10 @@ Public Class Form_ListBoxEdit
             Dim ri As Integer
             If .SelectedRows.Count = 0 Then
                 ri = .CurrentRow.Index
-                .Rows.RemoveAt(ri)
+                DTlistboxBindingSource.RemoveAt(ri) ' Mono's Rows.RemoveAt/Remove leave the bound row in the table
             Else
                 For Each r As DataGridViewRow In .SelectedRows
-                    .Rows.Remove(r)
+                    DTlistboxBindingSource.Remove(r.DataBoundItem)
                 Next
             End If
             .Refresh()
