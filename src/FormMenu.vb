@@ -1209,8 +1209,8 @@ Public Class FormMenu
     Dim killMsg As String = ""
     If System.Windows.Forms.Clipboard.ContainsFileDropList Then
       Dim eff As Integer = クリップタイプ()
-      Dim fileList As System.Collections.Specialized.StringCollection = _
-                      System.Windows.Forms.Clipboard.GetFileDropList
+      Dim fileList As New System.Collections.Specialized.StringCollection ' Mono's GetFileDropList throws on the String() that SetFileクリップ stores
+      fileList.AddRange(CType(System.Windows.Forms.Clipboard.GetData(DataFormats.FileDrop), String()))
       Dim i As Integer
       Dim sour As String
       Dim dest As String
@@ -1318,6 +1318,7 @@ Public Class FormMenu
     Dim temp(3) As Byte
 
     imo = My.Computer.Clipboard.GetData("Preferred DropEffect")
+    imo.Position = 0 ' Mono hands back the stream SetFileクリップ wrote, left at its end
     imo.Read(temp, 0, temp.Length)
     Return temp(0)
   End Function
@@ -1411,17 +1412,17 @@ Public Class FormMenu
       Case 0
         フォルダ作成()
       Case Else
-        txt編集("", nowIX)
+        txt編集("作成", nowIX)
     End Select
   End Sub
 
 
   Private Sub txt変更()
-    txt編集("", 1)
+    txt編集("変更", 1)
   End Sub
 
   Private Sub txt削除()
-    txt編集("", 1)
+    txt編集("削除", 1)
   End Sub
 
   Private Sub txt編集(ByVal 処理種別 As String, Optional ByVal txt種別 As Integer = 1)
