@@ -1044,12 +1044,15 @@ Module Module1
   End Sub
 
   ''' <summary>
-  ''' Sleeps first, then processes pending messages once.
+  ''' Processes messages while it waits: under Mono the clipboard's text is handed to the pasting
+  ''' window by this program's message loop, so a paste needs the loop running during the wait.
   ''' </summary>
   Public Sub Wait(ByVal m秒 As Integer)
-
-    Threading.Thread.Sleep(m秒)
-    My.Application.DoEvents()
+    Dim 終了 As Date = Now.AddMilliseconds(m秒)
+    Do
+      My.Application.DoEvents()
+      Threading.Thread.Sleep(1)
+    Loop While Now < 終了
   End Sub
 
   Public Sub HelpHtml(ByVal htmlName As String)
