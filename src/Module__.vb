@@ -311,10 +311,44 @@ Module Module実行
         ' string is reported and stops the script.
         If 呼び出し元をForeGround() = False Then Exit Sub
         Try
-            SendKeys.SendWait(sendString)
+            SendKeys送出(sendString)
         Catch ex As Exception
             エラーmsg(ex.Message, ":SendKeys Error")
         End Try
+    End Sub
+    ''' <summary>
+    ''' SendKeys.SendWait under Mono only reaches this program's own windows, so the SendKeys string
+    ''' is pressed through SendKeyInp: ^ + % add Ctrl, Shift, Alt to the next key, {NAME} is a key
+    ''' name, ~ is Enter, a capital letter adds Shift and any other character is its own key.
+    ''' </summary>
+    Private Sub SendKeys送出(ByVal keys As String)
+        Dim 修飾 As String = ""
+        Dim i As Integer = 1
+        Do While i <= Len(keys) And Not 中断指示
+            Dim k As String = Mid(keys, i, 1)
+            Select Case k
+                Case "^" : 修飾 &= "Ctrl+"
+                Case "+" : 修飾 &= "Shift+"
+                Case "%" : 修飾 &= "Alt+"
+                Case Else
+                    If k = "{" Then
+                        Dim e As Integer = InStr(i + 2, keys, "}")
+                        k = Mid(keys, i + 1, e - i - 1)
+                        i = e
+                    ElseIf k = "~" Then
+                        k = "Enter"
+                    ElseIf k = " " Then
+                        k = "Space"
+                    ElseIf IsNumeric(k) Then
+                        k = "D" & k
+                    ElseIf k <> k.ToLower Then
+                        修飾 &= "Shift+"
+                    End If
+                    SendKeyInp(修飾 & k)
+                    修飾 = ""
+            End Select
+            i += 1
+        Loop
     End Sub
     '
     Public Sub 関文処理(ByVal para As String)
