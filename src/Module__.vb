@@ -266,7 +266,7 @@ Module Module実行
                 ProcessStart(command1)
                 Exit Sub
             Case "makedir", "md"
-                CreateDir(command1)
+                CreateDir(path解釈(command1))
                 Exit Sub
                 '
             Case "sendkeys", "sk"
