@@ -14,6 +14,8 @@ Public Class Form_ListBoxEdit
 
         Dim rowstr As String() = Split(リストdata, vbCrLf)
         dt = DataSet1.DT_listbox
+        ' Unbound while the rows change: Mono's grid shows rows added to a bound table out of place.
+        DataGridView1.DataSource = Nothing
         ' Cleared first so a rebuild after paste or insert does not append to the old rows.
         dt.Clear()
 
@@ -28,6 +30,7 @@ Public Class Form_ListBoxEdit
 
             dt.Rows.Add(dr)
         Next
+        DataGridView1.DataSource = DTlistboxBindingSource
         ' Client width is the row header, the three columns, a vertical scroll bar and 8 pixels,
         ' e.g. 40 + 60 + 50 + 65 + 17 + 8 = 240. Height is kept.
         Dim wt As Integer
