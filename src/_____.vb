@@ -730,9 +730,10 @@ Module Module抽象文字列
         Return ""
     End Function
     Private Function FormatRtn(ByVal 文字列 As String, ByVal 書式 As String) As String
-        ' Dates are tried before numbers. For a number the format is the count of decimals:
-        ' "1234.5" with "2" gives "1,234.50" where commas group digits.
-        If IsDate(文字列) Then
+        ' Dates are tried before numbers, but a number stays a number though IsDate reads "12.5" as a
+        ' date. For a number the format is the count of decimals: "1234.5" with "2" gives "1,234.50"
+        ' where commas group digits.
+        If IsDate(文字列) AndAlso Not IsNumeric(文字列) Then
             Return 日付toString(CDate(文字列), 書式)
         End If
 
