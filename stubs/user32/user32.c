@@ -180,7 +180,7 @@ void keybd_event(unsigned char vk, unsigned char scan, int flags, long extra) {
     KeyCode k;
     if (!dpy() || !(k = XKeysymToKeycode(d, sym(vk)))) return;
     XTestFakeKeyEvent(d, k, !(flags & 2), CurrentTime);   /* flag 2: KEYEVENTF_KEYUP */
-    XFlush(d);
+    XSync(d, False);   /* processed before a later grab from the hotkey connection */
 }
 
 /* Only WM_CLOSE (0x10) is posted: it becomes WM_DELETE_WINDOW to the application's window. */
