@@ -941,6 +941,14 @@ Module Module1
 
     Try
       Process.Start(exePath)
+    Catch ex As System.ComponentModel.Win32Exception When Environment.OSVersion.Platform = PlatformID.Unix AndAlso _
+                                                          (IO.File.Exists(exePath) OrElse IO.Directory.Exists(exePath))
+      ' Mono opens no document or folder by its association ("Access denied"); xdg-open does that here.
+      Try
+        Process.Start("xdg-open", """" & exePath.Replace("\", "/") & """")
+      Catch ex2 As Exception
+        MessageBox.Show(exePath & vbCrLf & ex2.Message, "ProcessStart", MessageBoxButtons.OK, MessageBoxIcon.Error)
+      End Try
     Catch ex As Exception
       MessageBox.Show(exePath & vbCrLf & ex.Message, _
           "ProcessStart", _

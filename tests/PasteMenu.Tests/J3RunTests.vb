@@ -155,4 +155,25 @@ Public Class J3RunTests
         End Try
         Assert.Empty(Ui.Boxes)
     End Sub
+
+    <Fact>
+    Public Sub OtherFilesAndHelpOpenedByTheShell()
+        Dim bin = Path.Combine(dir, "bin"), log = Path.Combine(dir, "opened.txt")
+        Open("N Note.txt", "note", "bin/xdg-open", "#!/bin/sh" & vbLf & "echo ""$1"" >> " & log & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        Dim path0 = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & path0)
+        Try
+            RunItem("N Note.txt")
+            Ui.Run(Sub() ModuleMenu管理.ACTIVE_menu = fm)
+            Ui.Run(Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fm, {New KeyEventArgs(Keys.F1)}))
+            Assert.True(Ui.PumpUntil(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length = 2))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path0)
+        End Try
+        Dim opened = File.ReadAllLines(log)
+        Assert.Equal(Path.Combine(dir, "N Note.txt"), opened(0))
+        Assert.EndsWith("/doc/index.html", opened(1))
+        Assert.Empty(Ui.Boxes)
+    End Sub
 End Class
