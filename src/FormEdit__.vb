@@ -156,6 +156,7 @@ Public Class Form編集入力
         M管理系統.M管理load()
 
         ComboBox機能.Items.Clear()
+        ComboBox機能.ItemHeight = TextRenderer.MeasureText("機能", ComboBox機能.Font).Height + 1 'Mono leaves a list row blank when a Japanese line is taller than the row
         For Each 機能名 As String In [Enum].GetNames(GetType(機能))
             ComboBox機能.Items.Add(機能名)
         Next
