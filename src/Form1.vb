@@ -121,8 +121,6 @@ Public Class Form1
         フォルダ毎記憶 = New Cフォルダ毎記憶
         HotKeyOn()
         基本Dir設定()
-        Process辞書 = New C辞書(IO.Path.Combine(基本Dir, Profolder & "\_FolderList.txt"))
-        Process辞書.read()
         PasteMenu.ContextMenuStrip.ContextIni()
         timerKini()
     End Sub
@@ -143,6 +141,9 @@ Public Class Form1
                 基本Dir = 基本Dir既定値
             End If
         End If
+        ' The program registrations belong to the menu folder: read with it.
+        Process辞書 = New C辞書(IO.Path.Combine(基本Dir, Profolder & "\_FolderList.txt"))
+        Process辞書.read()
     End Sub
 
     Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
@@ -260,8 +261,6 @@ Public Class Form1
             Next
             If .MenuFolderを変更した Then
                 基本Dir設定()
-                Process辞書 = New C辞書(IO.Path.Combine(基本Dir, Profolder & "\_FolderList.txt"))
-                Process辞書.read()
                 fmMenu.フォルダ読み込み(基本Dir)
             End If
         End With
