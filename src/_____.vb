@@ -141,7 +141,7 @@ Module Module抽象文字列
     ''' Shows the tag as written, from SavedCmdString, and returns "" so the bad tag drops out of
     ''' the output.
     ''' </summary>
-    Private Function 文法違反() As String
+    Friend Function 文法違反() As String
         エラーmsg("[%" & SavedCmdString & "]", "Syntax Error")
         Return ""
     End Function

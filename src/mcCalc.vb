@@ -7,7 +7,7 @@ Public Class mcCalc
             Return CDbl(New DataTable().Compute(expr, ""))
         Catch ex As Exception
             ' 計算式でないものは他の文法違反と同じく表示し、実行を中断する(0 を返す)。
-            エラーmsg(expr, "Syntax Error")
+            文法違反()
             Return 0
         End Try
     End Function
