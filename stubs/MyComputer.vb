@@ -17,7 +17,7 @@ Namespace My
             FileIO.FileSystem.CopyFile(sourceFileName, destinationFileName)
         End Sub
         Public Sub CopyFile(ByVal sourceFileName As String, ByVal destinationFileName As String, ByVal showUI As UIOption)
-            FileIO.FileSystem.CopyFile(sourceFileName, destinationFileName)
+            CopyFile(sourceFileName, destinationFileName)
         End Sub
         Public Sub CopyDirectory(ByVal sourceDirectoryName As String, ByVal destinationDirectoryName As String)
             FileIO.FileSystem.CopyDirectory(sourceDirectoryName, destinationDirectoryName)
