@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 Public Class ComStubTests
     ''' <summary>Form1 loaded, and a menu open on a new folder as the program opens one.</summary>
@@ -24,7 +23,7 @@ Public Class ComStubTests
                                Dim m = OpenMenu(dir)
                                Dim e As New DragEventArgs(New DataObject(DataFormats.FileDrop, {src}), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
                                m.DragEffectSet(m.ListBox1, e)
-                               GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m.ListBox1, {e})
+                               Ui.Raise(m.ListBox1, "OnDragDrop", e)
                                m.Close()
                                Return m.FileInfoArr.Cast(Of FormMenu.fileInfo).Select(Function(f) f.fileName).ToList
                            End Function)

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports CM = PasteMenu.ContextMenuStrip
 
 ''' <summary>
@@ -38,7 +37,7 @@ Public Class ContextMenuTests
     End Function
 
     Private Sub Raise(name As String, e As EventArgs)
-        Ui.Run(Sub() GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fm, {e}))
+        Ui.Run(Sub() Ui.Raise(fm, name, e))
     End Sub
 
     Private Sub Key(k As Keys)

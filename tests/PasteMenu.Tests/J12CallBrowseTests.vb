@@ -49,7 +49,7 @@ Public Class J12CallBrowseTests
     End Sub
 
     Private Shared Sub Raise(c As Control, name As String, e As EventArgs)
-        Ui.Run(Sub() c.GetType.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e}))
+        Ui.Run(Sub() Ui.Raise(c, name, e))
     End Sub
 
     Private Shared Sub Key(m As FormMenu, k As Keys)

@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ''' <summary>
 ''' Items run as the menu runs them (FormMenu.Path実行), from a menu open on a temporary folder, into
@@ -74,7 +73,7 @@ Public Class J3RunTests
                                                e.ButtonOK.PerformClick()
                                            End Sub)
         Ui.WhenShown(Of Form_ListBox)(Sub(l) l.BeginInvoke(CType(Sub()
-                                                                     GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(l, {New KeyEventArgs(Keys.Control Or Keys.S)})
+                                                                     Ui.Raise(l, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.S))
                                                                      l.ListBox1.SelectedIndex = 1
                                                                      l.DialogResult = DialogResult.OK
                                                                      l.Close()
@@ -166,7 +165,7 @@ Public Class J3RunTests
         Try
             RunItem("N Note.txt")
             Ui.Run(Sub() ModuleMenu管理.ACTIVE_menu = fm)
-            Ui.Run(Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fm, {New KeyEventArgs(Keys.F1)}))
+            Ui.Run(Sub() Ui.Raise(fm, "OnKeyDown", New KeyEventArgs(Keys.F1)))
             Assert.True(Ui.PumpUntil(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length = 2))
         Finally
             Environment.SetEnvironmentVariable("PATH", path0)

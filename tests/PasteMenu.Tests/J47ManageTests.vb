@@ -1,4 +1,3 @@
-Imports System.Reflection
 
 ''' <summary>Temporary folders, menus and key presses of the J47 tests; 基本Dir is restored, Ui.Boxes cleared.</summary>
 Public MustInherit Class J47Base
@@ -34,7 +33,7 @@ Public MustInherit Class J47Base
     End Function
 
     Protected Shared Sub Key(c As Control, k As Keys)
-        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New KeyEventArgs(k)})
+        Ui.Raise(c, "OnKeyDown", New KeyEventArgs(k))
     End Sub
 
     Protected Shared Function Editor() As Form編集入力
@@ -161,7 +160,7 @@ Public Class J47ManageTests
                                   Dim e As New DragEventArgs(data, 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
                                   m.DragEffectSet(m.ListBox1, e)
                                   If move Then e.Effect = DragDropEffects.Move  ' as with Shift held
-                                  GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m.ListBox1, {e})
+                                  Ui.Raise(m.ListBox1, "OnDragDrop", e)
                               End Sub
                    drop(New DataObject(DataFormats.FileDrop, {Path.Combine(src, "B Two.c.pmen")}), False)
                    drop(New DataObject(DataFormats.FileDrop, {Path.Combine(src, "C Three.c.pmen")}), True)

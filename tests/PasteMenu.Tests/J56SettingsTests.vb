@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports PasteMenu.ModuleMenu管理
 
 ''' <summary>
@@ -58,7 +57,7 @@ Public Class J56SettingsTests
     End Sub
 
     Private Sub Key(k As Keys)
-        Ui.Run(Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fm, {New KeyEventArgs(k)}))
+        Ui.Run(Sub() Ui.Raise(fm, "OnKeyDown", New KeyEventArgs(k)))
     End Sub
 
     <Fact>
@@ -93,7 +92,7 @@ Public Class J56SettingsTests
         Ui.WhenShown(Of Form基本設定)(Sub(f) f.BeginInvoke(New MethodInvoker(AddressOf f.Button呼び出し定義.PerformClick)))
         Ui.WhenShown(Of Form呼び出し定義)(Sub(f)
                                         f.ComboBox_sKey.SelectedIndex = 2
-                                        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.TextBox_key, {New KeyEventArgs(Keys.F8)})
+                                        Ui.Raise(f.TextBox_key, "OnKeyDown", New KeyEventArgs(Keys.F8))
                                         f.TabControl1.SelectedIndex = 1
                                         f.CheckBox1.Checked = True
                                         f.Close()

@@ -82,6 +82,11 @@ Public Module Ui
         Return Run(done)
     End Function
 
+    ''' <summary>Raises a control's protected On... event method (e.g. "OnKeyDown") as the control itself would, on the calling thread.</summary>
+    Public Sub Raise(c As Control, name As String, e As EventArgs)
+        c.GetType.GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
     Private Sub Watch(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible Then Continue For
