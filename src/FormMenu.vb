@@ -596,6 +596,7 @@ Public Class FormMenu
 
   Private Sub フォルダ毎記憶_読出()
     実行ix = フォルダ毎記憶.読出(表示Dir)
+    選択ix = 実行ix
     マスウ位置設定ix()
   End Sub
 
@@ -1542,6 +1543,7 @@ Public Class FormMenu
 
   '=====================================================================================================       起動
   Public Sub 実行()
+    If Me.選択ix < 0 Then Exit Sub
     実行ix = 選択ix
     Dim fi As fileInfo = Me.FileInfoArr(選択ix)
     Dim path As String = 表示DirPath(fi.fileName)

@@ -147,6 +147,22 @@ Public Class J12CallBrowseTests
         Assert.Null(Hit())
     End Sub
 
+    ' A row selected in one folder is no row of the next folder loaded: Enter there runs nothing.
+    ' The pointer is moved off the menu: over it, it would select the row beneath.
+    <Fact>
+    Public Sub EnterRunsNothingWhenNoRowOfTheFolderIsSelected()
+        Ui.Run(Sub() M管理.Menuアクティブ化(base))
+        Dim m = Menu()
+        For i = 1 To 3 : Key(m, Keys.Down) : Next
+        Ui.Run(Sub()
+                   M管理.Menuアクティブ化(Path.Combine(base, "Own"))
+                   Cursor.Position = New Point(m.Right + 50, m.Bottom + 50)
+               End Sub)
+        Key(m, Keys.Enter)
+        Assert.Null(Hit())
+        Assert.Empty(Ui.Boxes)
+    End Sub
+
     <Fact>
     Public Sub PositionPerFolderAndOpenChainComeBack()
         Ui.Run(Sub() M管理.Menuアクティブ化(base))
