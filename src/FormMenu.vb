@@ -1784,6 +1784,7 @@ Public Class FormMenu
     If path = "" Then
       Return False
     Else
+      選択ix_save = 選択ix
       Path実行(path)
       Return True
     End If

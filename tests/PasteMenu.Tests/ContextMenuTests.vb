@@ -93,6 +93,23 @@ Public Class ContextMenuTests
         Assert.Empty(Ui.Boxes)
     End Sub
 
+    ' A key's operation acts on the selected row, as a Ctrl key's or the context menu's does.
+    <Fact>
+    Public Sub KeyDefinitionOperationActsOnSelectedItem()
+        Item("A One.c.pmen") : Item("B Two.c.pmen") : Item("C Three.c.pmen")
+        Item("_Key/F6.o.pmen", "window")
+        Open()
+        Dim target As String = Nothing
+        Ui.WhenShown(Of Form_ウィンドゥselect)(Sub(w)
+                                                target = w.選択file
+                                                w.Close()
+                                            End Sub)
+        For i = 1 To 3 : Key(Keys.Down) : Next
+        Key(Keys.F6)
+        Assert.Equal("C Three.c.pmen", target)
+        Assert.Empty(Ui.Boxes)
+    End Sub
+
     <Fact>
     Public Sub CallOfFolderListsItsFiles()
         Item("Lib/A First.c.pmen")
