@@ -247,7 +247,7 @@ Module Module抽象文字列
                 Case "ltrim"
                     Return LTrim(param1)
                 Case "chr"
-                    Return ChrRtn(param1)
+                    Return ChrRtn(args)
 
                 Case "crlf"
                     Return vbCrLf

@@ -55,9 +55,9 @@ Public Class J3RunTests
                            PasteMenu.My.MyProject.Forms.Form1.Show()
                            Return Module抽象文字列.具体化("[%x=5][%x]|[%t=k" & vbTab & "A[%crlf]r" & vbTab & "1][%t:r][%t:r,A]|" &
                                                    "[%foreachline:t,<[%line][%lineno]>]|[%ifequ:[%x],5,y,n]|[%strconv:abc,upper]|[(]x[)]|" &
-                                                   "[%format:1234.5,2]")
+                                                   "[%format:1234.5,2]|[%chr:65,66]")
                        End Function)
-        Assert.Equal("5|11|<k" & vbTab & "A1>" & vbCrLf & "<r" & vbTab & "12>" & vbCrLf & "|y|ABC|[x]|1,234.50", s)
+        Assert.Equal("5|11|<k" & vbTab & "A1>" & vbCrLf & "<r" & vbTab & "12>" & vbCrLf & "|y|ABC|[x]|1,234.50|AB", s)
         Assert.Empty(Ui.Boxes)
     End Sub
 
