@@ -19,6 +19,7 @@ Public Class Form作業
         End If
         Module1.Formをマウス位置に配置(ButtonOK)
         ButtonOK.Select()
+        TextBox1.ContextMenu = Nothing ' Mono workaround: its TextBox has a menu of its own, which wins over ContextMenuStrip1
     End Sub
 
 

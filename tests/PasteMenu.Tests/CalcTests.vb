@@ -88,6 +88,22 @@ Public Class WorkMenuTests
         Assert.Equal(" a" & vbCrLf & vbCrLf & " b", Conv("a" & vbCrLf & vbCrLf & "b", 0, 0, Function(f) f.行頭空白挿入ToolStripMenuItem))
         Assert.Equal("ガイウ123", Conv("ｶﾞｲｳ123", 0, 0, Function(f) f.カナ全角ToolStripMenuItem))
     End Sub
+
+    ' A right click in the text box opens the conversion menu (Mono's TextBox has a menu of its own).
+    <Fact>
+    Public Sub RightClickOpensConversionMenu()
+        Dim f As Form作業 = Nothing
+        Dim p = Ui.Run(Function()
+                           f = New Form作業
+                           f.Show()
+                           Return f.TextBox1.PointToScreen(New Point(20, 20))
+                       End Function)
+        ModuleApiTests.Xdo("mousemove " & p.X & " " & p.Y & " click 3")
+        Dim shown = Ui.PumpUntil(Function() f.ContextMenuStrip1.Visible, 2000)
+        ModuleApiTests.Xdo("key Escape")  ' closed as a user closes it, or it would keep the keys of later tests
+        Ui.Run(Sub() f.Close())
+        Assert.True(shown)
+    End Sub
 End Class
 
 Public Class HelpTests
