@@ -1198,7 +1198,7 @@ Public Class Form変文一括入力
             Next
             ' Needs at least one item, since SelectedIndex 0 on an empty list throws.
             c.SelectedIndex = 0
-            c.ItemHeight = FM.sizeY
+            c.ItemHeight = FM.Font高 ' Mono workaround: Mono honours ItemHeight (Windows ignores it here); the box's height below counts rows of Font高
             c.IntegralHeight = False
 
             ' Example: Font高 16 and 3 items give a height of 56, and the row spacing grows to at

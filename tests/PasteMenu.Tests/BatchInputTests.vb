@@ -65,6 +65,18 @@ Public Class BatchInputTests
         Assert.Equal({"", "wyz", "y", "wyz!", "wyz!"}, {V("Opt"), V("J"), V("K"), V("B"), aText})
     End Sub
 
+    ' Mono honours a list box's ItemHeight: an L row's items must fit its height, or a scroll bar covers them.
+    <Fact>
+    Public Sub ListRowFitsItsItems()
+        Dim fits As Boolean
+        Run("?R{~Size=L:S,M,L~}", Sub(d)
+                                      Dim l = CType(d.Controls("C0"), ListBox)
+                                      fits = l.ItemHeight * l.Items.Count <= l.ClientSize.Height
+                                      d.ButtonOK.PerformClick()
+                                  End Sub)
+        Assert.True(fits)
+    End Sub
+
     <Fact>
     Public Sub CancelStopsTheScript()
         Run("?R{~J=T:x~}~%After=1", Sub(d) d.Button_Cancel.PerformClick())
