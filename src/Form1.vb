@@ -258,6 +258,7 @@ Public Class Form1
             ' MenuFont and Menu行高 again.
             For Each m In Application.OpenForms.OfType(Of FormMenu)()
                 For Each b As Binding In m.ListBox1.DataBindings : b.ReadValue() : Next
+                m.listboxの幅計算()
             Next
             If .MenuFolderを変更した Then
                 基本Dir設定()

@@ -767,7 +767,7 @@ Public Class FormMenu
     Return 8
   End Function
 
-  Private Sub listboxの幅計算()
+  Public Sub listboxの幅計算()
     Dim maxDNW As Integer
     Dim fi As fileInfo
     Dim i As Integer

@@ -85,6 +85,17 @@ Public Class J56SettingsTests
         Assert.Empty(Ui.Boxes)
     End Sub
 
+    ' An open menu is laid out again for a new row height, so that all its rows show.
+    <Fact>
+    Public Sub OpenMenuFitsNewRowHeight()
+        Ui.WhenShown(Of Form基本設定)(Sub(f)
+                                      S.Menu行高 += 10
+                                      f.Close()
+                                  End Sub)
+        Ui.Run(Sub() fm.操作機能("setting"))
+        Assert.Equal({S.Menu行高, 2 * S.Menu行高 + 1}, Ui.Run(Function() {fm.ListBox1.ItemHeight, fm.ClientSize.Height}))
+    End Sub
+
     <Fact>
     Public Sub ChangedHotkeyWorksAtOnce()
         Dim t = ModuleApiTests.Caller("pm j56 hotkey")
