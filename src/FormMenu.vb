@@ -596,6 +596,7 @@ Public Class FormMenu
 
   Private Sub フォルダ毎記憶_読出()
     実行ix = フォルダ毎記憶.読出(表示Dir)
+    選択ix = 実行ix
     マスウ位置設定ix()
   End Sub
 
@@ -766,7 +767,7 @@ Public Class FormMenu
     Return 8
   End Function
 
-  Private Sub listboxの幅計算()
+  Public Sub listboxの幅計算()
     Dim maxDNW As Integer
     Dim fi As fileInfo
     Dim i As Integer
@@ -1542,6 +1543,7 @@ Public Class FormMenu
 
   '=====================================================================================================       起動
   Public Sub 実行()
+    If Me.選択ix < 0 Then Exit Sub
     実行ix = 選択ix
     Dim fi As fileInfo = Me.FileInfoArr(選択ix)
     Dim path As String = 表示DirPath(fi.fileName)
@@ -1782,6 +1784,7 @@ Public Class FormMenu
     If path = "" Then
       Return False
     Else
+      選択ix_save = 選択ix
       Path実行(path)
       Return True
     End If
