@@ -95,7 +95,13 @@ Public Class Form1
     Function 呼び出し元をForeGround() As Boolean
         ' Once set, the caller is not brought forward again and the mouse is not moved back again.
         If ForeGround済み Then Return True
+        ' Mono workaround: Mono sends its own windows' activation (the menu's Activate) to the window
+        ' manager, and learns that the menu has lost the focus, only as its message loop runs. What
+        ' is pending is pumped before, so it cannot follow the caller's activation, and the loss of
+        ' the focus after, before the pointer is put back over the menu, whose hover activates it.
+        Wait()
         If SetForegroundWindow() Then
+            My.Application.DoEvents()
             ' Puts the pointer back where it was when アクティブ化 captured it.
             Cursor.Position = 呼び出し元のマウス位置
             Wait()

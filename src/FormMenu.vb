@@ -1526,6 +1526,7 @@ Public Class FormMenu
 
   Public Sub fol編集close()
     Me.FMフォルダ名編集isOpen = False
+    Me.Select()
     マスウ位置設定ix()
   End Sub
 

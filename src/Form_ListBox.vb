@@ -114,6 +114,9 @@ Public Class Form_ListBox
             ' Shift or Ctrl with a letter does not match.
             Case 65 To 90, 48 To 57, Keys.NumPad0 To Keys.NumPad9
                 AZisPushed = True
+                ' Mono's type-ahead raises no SelectedIndexChanged for the row already selected (the
+                ' one under the pointer, say); Windows' does, so it is raised here.
+                If ListBox1.SelectedIndex >= 0 AndAlso ListBox1.FindString(ChrW(e.KeyCode - If(e.KeyCode >= Keys.NumPad0, 48, 0)), ListBox1.SelectedIndex) = ListBox1.SelectedIndex Then ListBox1_SelectedIndexChanged(ListBox1, e)
             Case Keys.Space
                 選択値 = ""
                 DialogResult = Windows.Forms.DialogResult.No

@@ -1,0 +1,140 @@
+''' <summary>
+''' PasteMenu run as a user runs it, by ../shared/run/start.sh: on an X display of its own with a
+''' window manager (openbox), the caller another program (a Tk text box titled CALLER whose text
+''' is mirrored to typed.txt). Each case calls the menu over the caller with the hotkey and presses
+''' keys, as xdotool does for a user.
+''' </summary>
+Public Class DesktopSession
+    Implements IDisposable
+    Public Const N As Integer = 71
+    Public ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", ".."))
+    Public ReadOnly RunDir As String
+    Private ReadOnly menu As String = Path.Combine(Path.GetTempPath, "pm_desktop_menu")
+
+    Public Sub New()
+        If Directory.Exists(menu) Then Directory.Delete(menu, True)
+        Directory.CreateDirectory(Path.Combine(menu, "S Sub"))
+        For Each item In {"A Alpha.p.pmen|alpha", "B Beta.p.pmen|beta", "C Scr.c.pmen|>s1~>s2", "D Keys.c.pmen|:xy",
+                          "E Pick.s.pmen|A one~B two", "F Key.p.pmen|K:[%keyname]", "S Sub/X Inner.p.pmen|inner"}
+            Dim p = item.Split("|"c)
+            File.WriteAllText(Path.Combine(menu, p(0)), p(1).Replace("~", vbCrLf))
+        Next
+        RunDir = Shell(Path.Combine(Root, "..", "shared", "run", "start.sh") & " " & N & " '" & menu & "'").Trim
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Shell(Path.Combine(Root, "..", "shared", "run", "stop.sh") & " " & N)
+    End Sub
+
+    ''' <summary>Runs a bash command on the session's display, from the project's root, and returns its output.</summary>
+    Public Function Shell(command As String) As String
+        Dim si As New ProcessStartInfo("bash", "-c """ & command.Replace("""", "\""") & """") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Root}
+        si.EnvironmentVariables("DISPLAY") = ":" & N
+        Using p = Process.Start(si)
+            Dim out = p.StandardOutput.ReadToEnd
+            p.WaitForExit()
+            Return out
+        End Using
+    End Function
+
+    Public Function Typed() As String
+        Dim f = Path.Combine(RunDir, "typed.txt")
+        Return If(File.Exists(f), File.ReadAllText(f), "")
+    End Function
+
+    ''' <summary>
+    ''' The caller is activated and emptied, the menu called over it, then each step is pressed:
+    ''' xdotool key names, "row:N" (a click on the menu's row N) or "click:NAME" (a click on the
+    ''' window of that name). Returns what the caller holds once it holds want, or after 4 s.
+    ''' </summary>
+    Public Function CallMenu(want As String, ParamArray steps As String()) As String
+        ActivateCaller()
+        Shell("xdotool mousemove 400 300 sleep 0.3 key ctrl+shift+m sleep 1.2")
+        For Each s In steps
+            If s.StartsWith("row:") Then
+                Click("○", 40, 22 * CInt(s.Substring(4)) + 11)
+            ElseIf s.StartsWith("click:") Then
+                Click(s.Substring(6), 8, 8)
+            Else
+                Shell("xdotool key " & s)
+            End If
+            Threading.Thread.Sleep(500)
+        Next
+        Return WaitTyped(want)
+    End Function
+
+    Public Sub ActivateCaller()
+        Shell("xdotool search --name '^CALLER$' windowactivate --sync; xdotool key ctrl+slash Delete")
+    End Sub
+
+    Private Sub Click(window As String, x As Integer, y As Integer)
+        Shell("xdotool mousemove --window $(xwininfo -name '" & window & "' | awk '/Window id/{print $4}') " & x & " " & y & " sleep 0.3 click 1")
+    End Sub
+
+    Public Function WaitTyped(want As String) As String
+        Dim until = Date.Now.AddSeconds(4)
+        While Typed() <> want And Date.Now < until
+            Threading.Thread.Sleep(100)
+        End While
+        Return Typed()
+    End Function
+End Class
+
+Public Class DesktopTests
+    Implements IClassFixture(Of DesktopSession)
+    Private ReadOnly s As DesktopSession
+
+    Public Sub New(session As DesktopSession)
+        s = session
+    End Sub
+
+    <Fact>
+    Public Sub KeyLetterAndClickPasteIntoCaller()
+        ' The letter's selection activates the menu; that activation must not follow the caller's.
+        Assert.Equal("alpha", s.CallMenu("alpha", "a"))
+        Assert.Equal("beta", s.CallMenu("beta", "row:1"))
+    End Sub
+
+    <Fact>
+    Public Sub EnterOnALaterShowingPastesIntoCaller()
+        ' The pointer put back over the menu must not select and activate it again.
+        s.CallMenu("alpha", "a")
+        Assert.Equal("beta", s.CallMenu("beta", "Down", "Return"))
+    End Sub
+
+    <Fact>
+    Public Sub ScriptLinesReachCaller()
+        Assert.Equal("s1s2", s.CallMenu("s1s2", "c"))
+        Assert.Equal("xy", s.CallMenu("xy", "d"))
+    End Sub
+
+    <Fact>
+    Public Sub PickListPastesIntoCaller()
+        Assert.Equal("two", s.CallMenu("two", "e", "b"))
+        ' After a script the pointer rests on the pick list's row B: its key picks it all the same.
+        s.CallMenu("s1s2", "c")
+        Assert.Equal("two", s.CallMenu("two", "e", "b"))
+        Assert.Equal("alpha", s.CallMenu("alpha", "a"))
+    End Sub
+
+    <Fact>
+    Public Sub DialogDuringExpansionThenPaste()
+        Assert.Equal("K:F7", s.CallMenu("K:F7", "f", "F7", "click:OK"))
+    End Sub
+
+    <Fact>
+    Public Sub SubMenuAndClosedFolderEditorKeepTheKeys()
+        Assert.Equal("inner", s.CallMenu("inner", "s", "x"))
+        ' Space closes the sub-menu; F2 on its folder opens the folder editor, whose close button
+        ' gives the keys back to the menu.
+        Assert.Equal("alpha", s.CallMenu("alpha", "space", "F2", "click:閉じる(&C)", "a"))
+    End Sub
+
+    <Fact>
+    Public Sub SecondStartRunsItemInCaller()
+        s.ActivateCaller()
+        s.Shell("cd " & s.RunDir & " && HOME=$PWD/home TMPDIR=$PWD/tmp MONO_IOMAP=all timeout 20 mono PasteMenu.exe 'MenuFolder/B Beta.p.pmen'")
+        Assert.Equal("beta", s.WaitTyped("beta"))
+    End Sub
+End Class
