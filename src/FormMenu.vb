@@ -557,6 +557,7 @@ Public Class FormMenu
     ByVal e As System.IO.FileSystemEventArgs)
 
     フォルダ読み込み_表示Dir()
+    If 選択ix >= FileInfoArr.Count Then 選択ix = -1
 
     If 選択すべきfileName <> "" Then
       カーソルをファイルに(選択すべきfileName)
@@ -596,7 +597,7 @@ Public Class FormMenu
 
   Private Sub フォルダ毎記憶_読出()
     実行ix = フォルダ毎記憶.読出(表示Dir)
-    選択ix = 実行ix
+    選択ix = If(実行ix < FileInfoArr.Count, 実行ix, -1)
     マスウ位置設定ix()
   End Sub
 

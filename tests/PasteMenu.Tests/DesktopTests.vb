@@ -14,8 +14,11 @@ Public Class DesktopSession
     Public Sub New()
         If Directory.Exists(menu) Then Directory.Delete(menu, True)
         Directory.CreateDirectory(Path.Combine(menu, "S Sub"))
+        Directory.CreateDirectory(Path.Combine(menu, "R Rows"))
         For Each item In {"A Alpha.p.pmen|alpha", "B Beta.p.pmen|beta", "C Scr.c.pmen|>s1~>s2", "D Keys.c.pmen|:xy",
-                          "E Pick.s.pmen|A one~B two", "F Key.p.pmen|K:[%keyname]", "S Sub/X Inner.p.pmen|inner"}
+                          "E Pick.s.pmen|A one~B two", "F Key.p.pmen|K:[%keyname]", "S Sub/X Inner.p.pmen|inner",
+                          "R Rows/A One.p.pmen|one", "R Rows/B Two.p.pmen|two",
+                          "R Rows/C Three.p.pmen|three"}
             Dim p = item.Split("|"c)
             File.WriteAllText(Path.Combine(menu, p(0)), p(1).Replace("~", vbCrLf))
         Next
@@ -121,6 +124,21 @@ Public Class DesktopTests
     <Fact>
     Public Sub DialogDuringExpansionThenPaste()
         Assert.Equal("K:F7", s.CallMenu("K:F7", "f", "F7", "click:OK"))
+    End Sub
+
+    <Fact>
+    Public Sub RowsGoneFromTheFolderSelectNothing()
+        ' C is the selected row of R; once B and C leave the folder, Enter runs nothing and the program lives on.
+        Assert.Equal("three", s.CallMenu("three", "r", "c"))
+        Dim folder = Path.Combine(s.RunDir, "MenuFolder", "R Rows")
+        Try
+            s.Shell("cd '" & folder & "' && mkdir -p ../../gone && mv B* C* ../../gone/ && sleep 1.5")
+            Assert.Equal("", s.CallMenu("", "Return"))
+            Assert.Equal("one", s.CallMenu("one", "a"))
+        Finally
+            s.Shell("cd '" & folder & "' && mv ../../gone/* . && sleep 1.5")
+            s.CallMenu("alpha", "space", "a")
+        End Try
     End Sub
 
     <Fact>
