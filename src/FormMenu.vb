@@ -935,6 +935,7 @@ Public Class FormMenu
       .is子孫form = True
       .フォルダ読み込み(path)
       .Show()
+      .Activate() 'Mono: Show asks the window manager for no activation, and openbox gives a new window none
       If 再現用 Then
       Else
         .項目選択()

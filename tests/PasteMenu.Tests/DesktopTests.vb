@@ -15,9 +15,10 @@ Public Class DesktopSession
         If Directory.Exists(menu) Then Directory.Delete(menu, True)
         Directory.CreateDirectory(Path.Combine(menu, "S Sub"))
         Directory.CreateDirectory(Path.Combine(menu, "R Rows"))
+        Directory.CreateDirectory(Path.Combine(menu, "T Tree", "U Under"))
         For Each item In {"A Alpha.p.pmen|alpha", "B Beta.p.pmen|beta", "C Scr.c.pmen|>s1~>s2", "D Keys.c.pmen|:xy",
                           "E Pick.s.pmen|A one~B two", "F Key.p.pmen|K:[%keyname]", "S Sub/X Inner.p.pmen|inner",
-                          "R Rows/A One.p.pmen|one", "R Rows/B Two.p.pmen|two",
+                          "T Tree/U Under/V Deeper.p.pmen|deeper", "R Rows/A One.p.pmen|one", "R Rows/B Two.p.pmen|two",
                           "R Rows/C Three.p.pmen|three"}
             Dim p = item.Split("|"c)
             File.WriteAllText(Path.Combine(menu, p(0)), p(1).Replace("~", vbCrLf))
@@ -48,8 +49,9 @@ Public Class DesktopSession
 
     ''' <summary>
     ''' The caller is activated and emptied, the menu called over it, then each step is pressed:
-    ''' xdotool key names, "row:N" (a click on the menu's row N) or "click:NAME" (a click on the
-    ''' window of that name). Returns what the caller holds once it holds want, or after 4 s.
+    ''' xdotool key names, "row:N" (a click on the menu's row N), "click:NAME" (a click on the
+    ''' window of that name) or another xdotool command (with a space).
+    ''' Returns what the caller holds once it holds want, or after 4 s.
     ''' </summary>
     Public Function CallMenu(want As String, ParamArray steps As String()) As String
         ActivateCaller()
@@ -59,6 +61,8 @@ Public Class DesktopSession
                 Click("○", 40, 22 * CInt(s.Substring(4)) + 11)
             ElseIf s.StartsWith("click:") Then
                 Click(s.Substring(6), 8, 8)
+            ElseIf s.Contains(" ") Then
+                Shell("xdotool " & s)
             Else
                 Shell("xdotool key " & s)
             End If
@@ -147,6 +151,14 @@ Public Class DesktopTests
         ' Space closes the sub-menu; F2 on its folder opens the folder editor, whose close button
         ' gives the keys back to the menu.
         Assert.Equal("alpha", s.CallMenu("alpha", "space", "F2", "click:閉じる(&C)", "a"))
+    End Sub
+
+    <Fact>
+    Public Sub EachSubMenuOpenedByKeyTakesTheKeys()
+        ' No row of Tree or Under is remembered and the pointer is off the menus: no hover activates them.
+        Assert.Equal("deeper", s.CallMenu("deeper", "mousemove 0 0", "t", "u", "v"))
+        ' The next showing reopens Tree and Under; Space closes each, and the base menu has the keys again.
+        Assert.Equal("alpha", s.CallMenu("alpha", "space", "space", "a"))
     End Sub
 
     <Fact>
