@@ -7,7 +7,7 @@ Public Class FormKeyName
 
         '現在のフォームのHotKeyを一時的に停止する
         Form1.HotKeyOff()
-        Module1.マウスカーソル位置指定(Me.ButtonOK)
+        Module1.表示時マウスカーソル位置指定(Me.ButtonOK)
 
     End Sub
 

@@ -28,7 +28,7 @@ Public Class Form項目追加
         Case Else
             ボタン = Button_文字貼付
         End Select
-        マウスカーソル位置指定(ボタン)
+        表示時マウスカーソル位置指定(ボタン)
         ボタン.Select()
 
     End Sub

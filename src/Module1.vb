@@ -127,6 +127,22 @@ Module Module1
     マウスカーソル位置指定(location)
   End Sub
 
+  ''' <summary>
+  ''' マウスカーソル位置指定 for a form's Load: the pointer is put on the control when the form is
+  ''' first activated. Mono raises Load before it places the form (CenterParent, or a Location set
+  ''' in Load) and before the window manager maps it, so PointToScreen in Load misses the form (a
+  ''' Mono workaround; on Windows the pointer ends on the same place).
+  ''' </summary>
+  Public Sub 表示時マウスカーソル位置指定(ByVal c As Control)
+    Dim fm As Form = c.FindForm()
+    Dim h As EventHandler = Nothing
+    h = Sub()
+          RemoveHandler fm.Activated, h
+          マウスカーソル位置指定(c)
+        End Sub
+    AddHandler fm.Activated, h
+  End Sub
+
   Public Sub マウスカーソル位置指定(ByVal c As Control, _
       ByVal 相対位置 As Point)
 
