@@ -8,6 +8,9 @@ Public Class FormColor
 
     Private Sub FormColor_Load(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles MyBase.Load
+        ' Mono draws no caption line taller than a button's text area, and at 96 dpi this button is
+        ' a pixel short for its caption: it gets the height of OK (a Mono workaround).
+        Me.Button色選択.Height = Me.ButtonOK.Height
         Formをマウス位置に配置(Me.Button色選択)
         Me.ButtonOK.Select()
 

@@ -167,6 +167,9 @@ Partial Public Class Form変文一括入力
             c.Text = 表記
             Wid = renderWidth(表記) + 16
             共通set(c)
+            ' Mono draws no caption line taller than the button's text area: the button grows to
+            ' its caption (a Mono workaround; on Windows the row is high enough already).
+            c.AutoSize = True
             AddHandler c.Click, h
         End Sub
     End Class
