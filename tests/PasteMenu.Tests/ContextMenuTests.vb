@@ -98,6 +98,7 @@ Public Class ContextMenuTests
     Public Sub KeyDefinitionOperationActsOnSelectedItem()
         Item("A One.c.pmen") : Item("B Two.c.pmen") : Item("C Three.c.pmen")
         Item("_Key/F6.o.pmen", "window")
+        ModuleApiTests.Xdo("mousemove 1279 1023")  ' off the menu: a row under the pointer, where an earlier test left it, is selected
         Open()
         Dim target As String = Nothing
         Ui.WhenShown(Of Form_ウィンドゥselect)(Sub(w)
