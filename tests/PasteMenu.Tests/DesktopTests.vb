@@ -50,7 +50,7 @@ Public Class DesktopSession
     ''' <summary>
     ''' The caller is activated and emptied, the menu called over it, then each step is pressed:
     ''' xdotool key names, "row:N" (a click on the menu's row N), "click:NAME" (a click on the
-    ''' window of that name), "click" (where the pointer is) or another xdotool command (with a space).
+    ''' window of that name) or another xdotool command (with a space).
     ''' Returns what the caller holds once it holds want, or after 4 s.
     ''' </summary>
     Public Function CallMenu(want As String, ParamArray steps As String()) As String
@@ -61,8 +61,6 @@ Public Class DesktopSession
                 Click("○", 40, 22 * CInt(s.Substring(4)) + 11)
             ElseIf s.StartsWith("click:") Then
                 Click(s.Substring(6), 8, 8)
-            ElseIf s = "click" Then
-                Shell("xdotool click 1")
             ElseIf s.Contains(" ") Then
                 Shell("xdotool " & s)
             Else
@@ -130,7 +128,7 @@ Public Class DesktopTests
     <Fact>
     Public Sub DialogDuringExpansionThenPaste()
         ' The dialog puts the pointer on its OK as it shows, so a click where the pointer is closes it.
-        Assert.Equal("K:F7", s.CallMenu("K:F7", "f", "F7", "click"))
+        Assert.Equal("K:F7", s.CallMenu("K:F7", "f", "F7", "click 1"))
     End Sub
 
     <Fact>
