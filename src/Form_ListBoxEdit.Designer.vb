@@ -26,7 +26,7 @@ Partial Class Form_ListBoxEdit
         Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form_ListBoxEdit))
-        Me.DataGridView1 = New System.Windows.Forms.DataGridView
+        Me.DataGridView1 = New 新規行DataGridView
         Me.KeyDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.値DataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.説明DataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn

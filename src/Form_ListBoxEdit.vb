@@ -147,6 +147,7 @@ Public Class Form_ListBoxEdit
     End Sub
 
     Private Function getRowString(ByVal r As DataGridViewRow) As String
+        If r.IsNewRow Then Return "" ' 新規行DataGridView's new row stands for no list row under Mono
         Dim key As String = r.DataBoundItem(0).ToString
         Dim fn As String = r.DataBoundItem(1).ToString
         Dim comment As String = r.DataBoundItem(2).ToString
@@ -197,10 +198,11 @@ Public Class Form_ListBoxEdit
             Dim ri As Integer
             If .SelectedRows.Count = 0 Then
                 ri = .CurrentRow.Index
+                If .CurrentRow.IsNewRow Then Return
                 DTlistboxBindingSource.RemoveAt(ri) ' Mono's Rows.RemoveAt/Remove leave the bound row in the table
             Else
                 For Each r As DataGridViewRow In .SelectedRows
-                    DTlistboxBindingSource.Remove(r.DataBoundItem)
+                    If Not r.IsNewRow Then DTlistboxBindingSource.Remove(r.DataBoundItem)
                 Next
             End If
             .Refresh()

@@ -24,7 +24,7 @@ Partial Class Form_TitleList
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form_TitleList))
-        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.DataGridView1 = New 新規行DataGridView()
         Me.DTtableSwitchBindingSource = New System.Windows.Forms.BindingSource(Me.components)
         Me.DataSet1 = New PasteMenu.DataSet1()
         Me.Button_OK = New System.Windows.Forms.Button()

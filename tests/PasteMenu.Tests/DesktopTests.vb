@@ -19,7 +19,7 @@ Public Class DesktopSession
         For Each item In {"A Alpha.p.pmen|alpha", "B Beta.p.pmen|beta", "C Scr.c.pmen|>s1~>s2", "D Keys.c.pmen|:xy",
                           "E Pick.s.pmen|A one~B two", "F Key.p.pmen|K:[%keyname]", "S Sub/X Inner.p.pmen|inner",
                           "T Tree/U Under/V Deeper.p.pmen|deeper", "R Rows/A One.p.pmen|one", "R Rows/B Two.p.pmen|two",
-                          "R Rows/C Three.p.pmen|three"}
+                          "R Rows/C Three.p.pmen|three", "G Grid.s.pmen|A one"}
             Dim p = item.Split("|"c)
             File.WriteAllText(Path.Combine(menu, p(0)), p(1).Replace("~", vbCrLf))
         Next
@@ -75,7 +75,7 @@ Public Class DesktopSession
         Shell("xdotool search --name '^CALLER$' windowactivate --sync; xdotool key ctrl+slash Delete")
     End Sub
 
-    Private Sub Click(window As String, x As Integer, y As Integer)
+    Public Sub Click(window As String, x As Integer, y As Integer)
         Shell("xdotool mousemove --window $(xwininfo -name '" & window & "' | awk '/Window id/{print $4}') " & x & " " & y & " sleep 0.3 click 1")
     End Sub
 
@@ -160,6 +160,20 @@ Public Class DesktopTests
         Assert.Equal("deeper", s.CallMenu("deeper", "mousemove 0 0", "t", "u", "v"))
         ' The next showing reopens Tree and Under; Space closes each, and the base menu has the keys again.
         Assert.Equal("alpha", s.CallMenu("alpha", "space", "space", "a"))
+    End Sub
+
+    <Fact>
+    Public Sub RowTypedIntoTheGridsNewRowIsWritten()
+        ' Ctrl+click on the pick list's row opens its editor on row "A one"; cherry is typed into the
+        ' new row's 値 (at 92,55), Tab keeps it, and going down to the new row and back adds none.
+        ' The new row holds no row of the list: Ctrl+D there deletes nothing.
+        s.CallMenu("", "g", "keydown ctrl", "click:Grid", "keyup ctrl")
+        s.Click("ListBox 編集", 92, 55)
+        s.Shell("xdotool type cherry; xdotool key Tab sleep 0.3 key Down sleep 0.3 key ctrl+d sleep 0.3 key Up sleep 0.3")
+        s.Click("&OK", 8, 8)
+        s.Shell("sleep 0.5; xdotool key space")
+        Dim written = File.ReadAllLines(Path.Combine(s.RunDir, "MenuFolder", "G Grid.s.pmen"))
+        Assert.Equal({"A one", "cherry"}, written.Select(Function(l) l.Trim(ChrW(&HFEFF), ControlChars.Tab)))
     End Sub
 
     <Fact>
