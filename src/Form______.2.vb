@@ -234,7 +234,6 @@ Public Class Form変文一括入力
         Me.ResumeLayout(False)
 
         Formをマウス位置に配置(ButtonOK)
-        表示時マウスカーソル位置指定(ButtonOK)
 
         A更新()
 

@@ -221,6 +221,7 @@ Module Module1
     With c
       Dim location As Point
       Dim parentForm As Form = .Parent
+      parentForm.StartPosition = FormStartPosition.Manual ' Mono centres a CenterParent form after its Load, over this place
 
       'マウス位置に移動
       With c
@@ -236,6 +237,9 @@ Module Module1
         Dim delta As Size = parentForm.Location - locationOld
         マウスカーソル位置指定(Cursor.Position + delta)
       End If
+      ' Mono's PointToScreen leaves out the frame until the window manager maps the form, so the
+      ' pointer is put on the control again once the form shows.
+      表示時マウスカーソル位置指定(c)
     End With
   End Sub
 

@@ -19,7 +19,7 @@ Public Class DesktopSession
         For Each item In {"A Alpha.p.pmen|alpha", "B Beta.p.pmen|beta", "C Scr.c.pmen|>s1~>s2", "D Keys.c.pmen|:xy",
                           "E Pick.s.pmen|A one~B two", "F Key.p.pmen|K:[%keyname]", "S Sub/X Inner.p.pmen|inner",
                           "T Tree/U Under/V Deeper.p.pmen|deeper", "R Rows/A One.p.pmen|one", "R Rows/B Two.p.pmen|two",
-                          "R Rows/C Three.p.pmen|three", "G Grid.s.pmen|A one"}
+                          "R Rows/C Three.p.pmen|three", "G Grid.s.pmen|A one", "W Work.p.pmen|[%work:Hello]"}
             Dim p = item.Split("|"c)
             File.WriteAllText(Path.Combine(menu, p(0)), p(1).Replace("~", vbCrLf))
         Next
@@ -78,6 +78,14 @@ Public Class DesktopSession
     Public Sub Click(window As String, x As Integer, y As Integer)
         Shell("xdotool mousemove --window $(xwininfo -name '" & window & "' | awk '/Window id/{print $4}') " & x & " " & y & " sleep 0.3 click 1")
     End Sub
+
+    ''' <summary>The pointer's place, or a window's (by its name) upper-left corner and size, as x, y, w, h.</summary>
+    Public Function Place(Optional window As String = Nothing) As Integer()
+        Dim out = If(window Is Nothing, Shell("xdotool getmouselocation --shell"),
+                     Shell("xwininfo -name '" & window & "' | sed -n 's/^ *Absolute upper-left \(.\): */\1=/p; s/^ *\(Width\|Height\): */\1=/p'"))
+        Return out.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Where(Function(l) l.Contains("=")).
+            Select(Function(l) CInt(l.Split("="c)(1))).ToArray
+    End Function
 
     Public Function WaitTyped(want As String) As String
         Dim until = Date.Now.AddSeconds(4)
@@ -174,6 +182,21 @@ Public Class DesktopTests
         s.Shell("sleep 0.5; xdotool key space")
         Dim written = File.ReadAllLines(Path.Combine(s.RunDir, "MenuFolder", "G Grid.s.pmen"))
         Assert.Equal({"A one", "cherry"}, written.Select(Function(l) l.Trim(ChrW(&HFEFF), ControlChars.Tab)))
+    End Sub
+
+    <Fact>
+    Public Sub WorkWindowOpensUnderThePointer()
+        ' The work window is CenterParent; its Load puts it with OK under the pointer.
+        s.CallMenu("")
+        Dim called = s.Place()
+        s.Shell("xdotool key w sleep 1.5")
+        Dim pointer = s.Place(), ok = s.Place("O K")
+        s.Shell("xdotool click 1")
+        Assert.InRange(pointer(0), ok(0), ok(0) + ok(2))
+        Assert.InRange(pointer(1), ok(1), ok(1) + ok(3))
+        ' Off only by the title bar, left out by Mono's PointToScreen before the window is mapped.
+        Assert.InRange(pointer(1) - called(1), -30, 30)
+        Assert.Equal("Hello", s.WaitTyped("Hello"))
     End Sub
 
     <Fact>
