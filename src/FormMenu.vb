@@ -254,6 +254,24 @@ Public Class FormMenu
 
   End Sub
 
+  ''' <summary>
+  ''' Under Mono the window manager moves the window some time after Location is set, and until then
+  ''' PointToScreen answers the old place; the placing code reads it right after a move, so the move
+  ''' is waited for (at most half a second). Windows moves the window at once.
+  ''' </summary>
+  Protected Overrides Sub SetBoundsCore(ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal specified As BoundsSpecified)
+    If Type.GetType("Mono.Runtime") Is Nothing OrElse Not Me.Visible Then
+      MyBase.SetBoundsCore(x, y, width, height, specified)
+      Exit Sub
+    End If
+    Dim 枠 As Point = Me.PointToScreen(Point.Empty) - Me.Location
+    MyBase.SetBoundsCore(x, y, width, height, specified)
+    Dim 期限 As Integer = Environment.TickCount + 500
+    Do While Me.PointToScreen(Point.Empty) - Me.Location <> 枠 AndAlso Environment.TickCount < 期限
+      Threading.Thread.Sleep(5)
+    Loop
+  End Sub
+
   Private Sub FormMenu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
     HeaderSize = Me.Size - Me.ClientSize
 

@@ -200,9 +200,28 @@ Public Class DesktopTests
     End Sub
 
     <Fact>
+    Public Sub TitleRulePutsThePointerOnItsRowOfTheMenuAsItNowStands()
+        ' CALLER holds CALL: the rule puts the pointer on Alpha's row (the first), from wherever the menu is called.
+        Dim rule = Path.Combine(s.RunDir, "MenuFolder", "_title-switch.txt")
+        File.WriteAllText(rule, "CALL" & vbTab & "A Alpha.p.pmen" & vbCrLf)
+        Try
+            For Each at In {"400 300", "700 150", "200 700"}
+                s.ActivateCaller()
+                s.Shell("xdotool mousemove " & at & " sleep 0.3 key ctrl+shift+m sleep 1.2")
+                Dim pointer = s.Place(), menu = s.Place("○")
+                Assert.InRange(pointer(0), menu(0), menu(0) + menu(2))
+                Assert.InRange(pointer(1), menu(1), menu(1) + 21)
+            Next
+            Assert.Equal("alpha", s.CallMenu("alpha", "Return"))
+        Finally
+            File.Delete(rule)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SecondStartRunsItemInCaller()
         s.ActivateCaller()
-        s.Shell("cd " & s.RunDir & " && HOME=$PWD/home TMPDIR=$PWD/tmp MONO_IOMAP=all timeout 20 mono PasteMenu.exe 'MenuFolder/B Beta.p.pmen'")
+        s.Shell("cd " & s.RunDir & " && HOME=$PWD/home TMPDIR=$PWD/tmp MONO_IOMAP=all timeout 20 mono PasteMenu.exe ""$PWD/MenuFolder/B Beta.p.pmen""")
         Assert.Equal("beta", s.WaitTyped("beta"))
     End Sub
 End Class
