@@ -54,8 +54,7 @@ Public Class DesktopSession
     ''' Returns what the caller holds once it holds want, or after 4 s.
     ''' </summary>
     Public Function CallMenu(want As String, ParamArray steps As String()) As String
-        ActivateCaller()
-        Shell("xdotool mousemove 400 300 sleep 0.3 key ctrl+shift+m sleep 1.2")
+        CallAt("400 300")
         For Each s In steps
             If s.StartsWith("row:") Then
                 Click("○", 40, 22 * CInt(s.Substring(4)) + 11)
@@ -70,6 +69,12 @@ Public Class DesktopSession
         Next
         Return WaitTyped(want)
     End Function
+
+    ''' <summary>The caller is activated and emptied, and the menu called over it with the pointer at "X Y".</summary>
+    Public Sub CallAt(at As String)
+        ActivateCaller()
+        Shell("xdotool mousemove " & at & " sleep 0.3 key ctrl+shift+m sleep 1.2")
+    End Sub
 
     Public Sub ActivateCaller()
         Shell("xdotool search --name '^CALLER$' windowactivate --sync; xdotool key ctrl+slash Delete")
@@ -206,8 +211,7 @@ Public Class DesktopTests
         File.WriteAllText(rule, "CALL" & vbTab & "A Alpha.p.pmen" & vbCrLf)
         Try
             For Each at In {"400 300", "700 150", "200 700"}
-                s.ActivateCaller()
-                s.Shell("xdotool mousemove " & at & " sleep 0.3 key ctrl+shift+m sleep 1.2")
+                s.CallAt(at)
                 Dim pointer = s.Place(), menu = s.Place("○")
                 Assert.InRange(pointer(0), menu(0), menu(0) + menu(2))
                 Assert.InRange(pointer(1), menu(1), menu(1) + 21)
