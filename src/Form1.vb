@@ -270,6 +270,7 @@ Public Class Form1
                 基本Dir設定()
                 fmMenu.フォルダ読み込み(基本Dir)
             End If
+            .Dispose()
         End With
         Call timerKini()
     End Sub

@@ -101,7 +101,7 @@ Public Class Formソフト対応
             Process辞書.登録(TextBox_登録名.Text, 規定フォルダ名)
             Process辞書.write()
         Catch ex As Exception
-
+            MessageBox.Show(規定フォルダ & vbCrLf & ex.Message, "登録", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Label作成フォルダ名表示()

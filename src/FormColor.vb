@@ -122,10 +122,14 @@ Public Class FormColor
 
             gr.CopyFromScreen(rc.X, rc.Y, 0, 0, bmp.Size)
             Col = bmp.GetPixel(0, 0)
+            gr.Dispose()
+            bmp.Dispose()
 
             色設定(Col)
         Catch ex As Exception
+            Me.Timer1.Stop() ' one box at a time: no tick samples while it is open
             MessageBox.Show(ex.Message, " Capter", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Timer1.Start()
         End Try
     End Sub
     Private Function CapterImage(ByVal rc As Rectangle) As Bitmap

@@ -131,7 +131,7 @@ Public Class Form編集入力
         Module1.マウスカーソル位置指定(マウス位置保存)
 
         Select Case Txt種別
-            Case 6, 7
+            Case 6, 7, 8
             Case Else
                 If My.Settings.編集size <> Me.Size Then
                     My.Settings.編集size = Me.Size
@@ -285,18 +285,20 @@ Public Class Form編集入力
 
     Private Sub 適用()
 
+        Dim 完了 As Boolean
         Select Case 処理種別
             Case "変更"
-                変更処理(False)
+                完了 = 変更処理(False)
             Case "作成"
-                変更処理(True)
+                完了 = 変更処理(True)
             Case "削除"
-                削除()
+                完了 = 削除()
         End Select
-        Me.Close()
+        ' A cancelled overwrite or a failed write or delete keeps the form and its input open.
+        If 完了 Then Me.Close()
     End Sub
 
-    Private Sub 変更処理(ByVal 作成処理 As Boolean)
+    Private Function 変更処理(ByVal 作成処理 As Boolean) As Boolean
 
 
         Dim yenFile As String = FileName形成(Me.TextBox順名.Text, Me.ComboBox_Key文字.Text,
@@ -309,12 +311,9 @@ Public Class Form編集入力
             If System.IO.File.Exists(yenPath) Then
                 If MessageBox.Show(yenFile + " は登録済みです。上書きしますか？", "更新確認",
                                     MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Cancel Then
-                    Exit Sub
+                    Return False
                 End If
             End If
-        Else
-            '変更処理の場合
-            削除()
         End If
 
         Dim 内容 As String = Me.TextBox内容.Text
@@ -322,28 +321,30 @@ Public Class Form編集入力
             内容 = ""
         End If
         If Not TextWrite(yenPath, 内容) Then
-            Exit Sub
+            Return False
         End If
 
 
         WritedPath = yenPath
 
         If 作成処理 Then
-            Exit Sub '作成はここまで
+            Return True '作成はここまで
         End If
 
         If FileName = "" Then
-            Exit Sub
+            Return True
         End If
 
 
         Dim 元yenPath As String = 編集DirPath(FileName)
+        '変更処理の場合: the original goes only once the new file is written, and not when it is that same file
+        If String.Compare(元yenPath, WritedPath, True) <> 0 AndAlso Not 削除() Then Return False
         Module1.Process辞書.ReNameAll(元yenPath, WritedPath)
         '辞書の整理後　編集中の項目の_titleSwitch　のrename
 
         TitelSubRename(FileName, yenFile)
-
-    End Sub
+        Return True
+    End Function
 
     Private Sub TitelSubRename(ByVal oldFile As String, ByVal newFile As String)
         Dim tPath As String = System.IO.Path.Combine(編集dir, "_title-switch.txt")
@@ -354,15 +355,17 @@ Public Class Form編集入力
     End Sub
 
 
-    Private Sub 削除()
+    Private Function 削除() As Boolean
         Dim mingPath As String = 編集DirPath(FileName)
         Try
             My.Computer.FileSystem.DeleteFile(mingPath, FileIO.UIOption.OnlyErrorDialogs,
                                   FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "delete file error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
         End Try
-    End Sub
+        Return True
+    End Function
 
 #End Region
 

@@ -33,6 +33,7 @@ Public Class FormFont
                 End If
             End If
         Next
+        installedFontCollection1.Dispose()
 
     End Sub
     ''' <summary>
@@ -62,7 +63,9 @@ Public Class FormFont
             ' Keeps the current preview size. If the constructor throws, the beep signals it and
             ' the previous preview font stays.
             Dim font1 As New Font(familyName, TextBox_表示.Font.Size)
+            Dim font0 As Font = TextBox_表示.Font
             TextBox_表示.Font = font1
+            If font0 IsNot Me.Font Then font0.Dispose() ' the form's own font stays
         Catch ex As Exception
             Beep()
         End Try
@@ -90,6 +93,7 @@ Public Class FormFont
 
     Private Sub Button_down_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_down.Click
         With ListBox1
+            If .Items.Count = 0 Then Return
             ' With nothing selected SelectedIndex is -1, so the first press picks item 0.
             Dim index As Integer = .SelectedIndex + 1
 

@@ -53,7 +53,7 @@ Public Class FormLinkList
         End Try
         If isFileOnly Then
             Dim sFilename As String = IO.Path.GetFileName(初期path)
-            ListBoxFiles.SelectedItem = 表示用文字列に変換(sFilename)
+            ListBoxFiles.SelectedItem = New FileName分解(sFilename, False).主名 ' LIstUpFiles lists bare main names
         End If
     End Sub
 

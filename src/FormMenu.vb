@@ -748,6 +748,7 @@ Public Class FormMenu
         sortHead = "Z"
         Dim ico As System.Drawing.Icon = System.Drawing.Icon.ExtractAssociatedIcon(path)
         Dim img As System.Drawing.Image = ico.ToBitmap
+        ico.Dispose()
         Me.ImageListWork.Images.Add(img)
         imageIXP = imageIXP + 1
         ix = imageIXP
@@ -898,10 +899,12 @@ Public Class FormMenu
 
       e.Graphics.DrawString(StrConv(keyChar, VbStrConv.Wide, 1041), e.Font, kb, _
                    New RectangleF(dx + 1, y, lbh, h))
+      kb.Dispose()
 
       kb = New System.Drawing.SolidBrush(My.Settings.lbKey字色)
       e.Graphics.DrawString(StrConv(keyChar, VbStrConv.Wide, 1041), e.Font, kb, _
                 New RectangleF(dx, y - 1, lbh, h))
+      kb.Dispose()
 
     End If
 
@@ -1339,6 +1342,7 @@ Public Class FormMenu
     Dim temp(3) As Byte
 
     imo = My.Computer.Clipboard.GetData("Preferred DropEffect")
+    If imo Is Nothing Then Return 趣旨_COPY ' a file list put there without an effect is copied
     imo.Position = 0 ' Mono hands back the stream SetFileクリップ wrote, left at its end
     imo.Read(temp, 0, temp.Length)
     Return temp(0)

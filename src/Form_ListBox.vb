@@ -179,6 +179,7 @@ Public Class Form_ListBox
 
         ' A gray copy is drawn one pixel offset first, as a shadow under the coloured key.
         e.Graphics.DrawString(s, e.Font, bKey字色, New RectangleF(X + 1, Y + 2, l行高, h - 1))
+        bKey字色.Dispose()
 
         bKey字色 = New SolidBrush(My.Settings.lbKey字色)
         e.Graphics.DrawString(s, e.Font, bKey字色, New RectangleF(X, Y + 1, l行高, h - 1))

@@ -185,6 +185,7 @@ Public Class Form_ListBoxEdit
             End If
             ' 張り付け
             sb.Append(value)
+            If Not value.EndsWith(vbCrLf) Then sb.Append(vbCrLf) ' the last pasted line stays a row of its own
             ' Stops at RowCount - 2 so the grid's trailing new-row placeholder is not written out.
             sp = getRowStrings(cidx, .RowCount - 2)
             sb.Append(sp)

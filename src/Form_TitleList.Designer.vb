@@ -76,7 +76,7 @@ Partial Class Form_TitleList
         'Button1
         '
         Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Button1.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Button1.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Button1.Location = New System.Drawing.Point(8, 180)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(80, 29)

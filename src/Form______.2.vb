@@ -655,7 +655,7 @@ Public Class Form変文一括入力
                 If Mid(fk, 1, 1) = "\" Then
                     Return 特殊記号解釈(Mid(fk, 2))
                 End If
-                Return 追加機能
+                Return Mid(追加機能, 1, Len(fk))
         End Select
     End Function
 

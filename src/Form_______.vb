@@ -21,7 +21,7 @@ Public Class Form編集フォルダ名
                     TextBox名前.Select()
                 Case "K"
                     ComboBox_Key文字.Select()
-                Case "J"
+                Case "J", "Z"
                     TextBox順名.Select()
                 Case "S"
                     適用()

@@ -106,6 +106,7 @@ Public Class Form_ウィンドゥselect
         With New Form_TitleList
             .辞書path = 辞書path
             .ShowDialog()
+            .Dispose()
         End With ' Form_TitleList
         辞書.read()
         登録名初期化()

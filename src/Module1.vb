@@ -745,7 +745,7 @@ Module Module1
       ByVal 初期値 As String, _
       ByVal 一行モード As Boolean) As String
 
-    Dim fm As New Form作業
+    Using fm As New Form作業
     With fm
       .一行モード = 一行モード
       .Text = タイトル
@@ -758,6 +758,7 @@ Module Module1
       End If
 
     End With
+    End Using
 
     Return ""
 
@@ -983,11 +984,15 @@ Module Module1
 
     Try
       Dim p As Process = Process.Start(exePath)
+      If p Is Nothing Then Exit Sub ' the path went to a program that was already running
       ' WaitForInputIdle throws for a process without a message loop; that error is reported like
-      ' a start failure.
-      p.WaitForInputIdle()
-      p.Close()
-      p.Dispose()
+      ' a start failure, once the process handle is released.
+      Try
+        p.WaitForInputIdle()
+      Finally
+        p.Close()
+        p.Dispose()
+      End Try
 
     Catch ex As Exception
       MessageBox.Show(exePath & vbCrLf & ex.Message, _

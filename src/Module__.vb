@@ -113,7 +113,7 @@ Module Module実行
             If subLevel = 0 Then
                 If left = "{" Then
                     subLevel += 1
-                    cmdLine = Mid(ss, 1, Len(ss) - 1)
+                    cmdLine = Mid(ss, 1, Len(ss.TrimEnd) - 1)
                     subLine = ""
                 Else
                     cmdlineList.Add(ss)
@@ -126,7 +126,7 @@ Module Module実行
                     Case "}"
                         subLevel -= 1
                         If subLevel = 0 Then
-                            subLine &= Mid(ss, 1, Len(ss) - 1)
+                            subLine &= Mid(ss, 1, Len(ss.TrimEnd) - 1)
                             ' A header starting with "@" only defines a named block in 関文辞書 and
                             ' runs nothing. A later definition with the same name replaces the
                             ' earlier one.

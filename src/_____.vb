@@ -181,6 +181,7 @@ Module Module抽象文字列
             param2 = asplit.具体化item(1)
             param3 = asplit.具体化item(2)
             param4 = asplit.具体化item(3)
+            SavedCmdString = cmdString ' the expansions above set it to their own tags
         End If
 
         If isCmd Then
@@ -662,9 +663,9 @@ Module Module抽象文字列
     End Function
     Private Function 数値化(ByVal 計算式 As String) As Double
 
-        ' Plain numbers go through Val; anything else is handed to mcCalc as an expression.
+        ' Plain numbers go through CDbl; anything else is handed to mcCalc as an expression.
         If IsNumeric(計算式) Then
-            Return Val(計算式)
+            Return CDbl(計算式)
         End If
         Dim clad As New mcCalc
 
@@ -702,7 +703,7 @@ Module Module抽象文字列
             ' Numeric items become the character with that code, others are expanded: "65,66"
             ' gives "AB".
             If IsNumeric(itm) Then
-                itm = ChrW(itm)
+                sb.Append(ChrW(itm)) : Continue For
             End If
             sb.Append(具体化(itm))
         Next
@@ -947,7 +948,6 @@ Module Module抽象文字列
                     KakoCount -= 1
                 ElseIf chr = "[" Then
                     KakoCount += 1
-                    p += 1
                 End If
                 p += 1
             Loop
@@ -1057,9 +1057,10 @@ Module Module抽象文字列
             PS = work
             toKE()
 
-            ' An unmatched "[" sets 括弧内 to the rest of that line and returns False, which ends the
-            ' loop in 具体化.
+            ' An unmatched "[" keeps the rest of the text as written, sets 括弧内 to the rest of that
+            ' line and returns False, which ends the loop in 具体化.
             If 対応する括弧が無い Then
+                OS.Append(Mid$(text, PS))
                 work = InStr(PS, text, vbCrLf)
                 If work > 0 Then
                     括弧内 = Mid(text, PS + 1, work - PS - 1)

@@ -86,14 +86,15 @@ Public Class BatchInputTests
 
     <Fact>
     Public Sub ButtonAppendsOrReplaces()
-        ' "\s_add" appends the function's value after a space; no rule replaces the text.
-        Run("@f{~return:x~}~?R{~J=T:one|B:@f,\s_add~K=T:one|B:@f~}",
+        ' "\s_add" appends the function's value after a space, "-_add" after a dash; no rule replaces the text.
+        Run("@f{~return:x~}~?R{~J=T:one|B:@f,\s_add~K=T:one|B:@f~L=T:one|B:@f,-_add~}",
             Sub(d)
                 CType(d.Controls("C1"), Button).PerformClick()
                 CType(d.Controls("C3"), Button).PerformClick()
+                CType(d.Controls("C5"), Button).PerformClick()
                 d.ButtonOK.PerformClick()
             End Sub)
-        Assert.Equal({"one x", "x"}, {V("J"), V("K")})
+        Assert.Equal({"one x", "x", "one-x"}, {V("J"), V("K"), V("L")})
     End Sub
 
     <Fact>

@@ -55,9 +55,9 @@ Public Class J3RunTests
                            PasteMenu.My.MyProject.Forms.Form1.Show()
                            Return Module抽象文字列.具体化("[%x=5][%x]|[%t=k" & vbTab & "A[%crlf]r" & vbTab & "1][%t:r][%t:r,A]|" &
                                                    "[%foreachline:t,<[%line][%lineno]>]|[%ifequ:[%x],5,y,n]|[%strconv:abc,upper]|[(]x[)]|" &
-                                                   "[%format:1234.5,2]|[%chr:65,66]")
+                                                   "[%format:1234.5,2]|[%chr:65,66]|a[b")
                        End Function)
-        Assert.Equal("5|11|<k" & vbTab & "A1>" & vbCrLf & "<r" & vbTab & "12>" & vbCrLf & "|y|ABC|[x]|1,234.50|AB", s)
+        Assert.Equal("5|11|<k" & vbTab & "A1>" & vbCrLf & "<r" & vbTab & "12>" & vbCrLf & "|y|ABC|[x]|1,234.50|AB|a[b", s)
         Assert.Empty(Ui.Boxes)
     End Sub
 
@@ -88,7 +88,7 @@ Public Class J3RunTests
     <Fact>
     Public Sub ScriptCommandsReachCaller()
         caller = ModuleApiTests.Caller("pm script")
-        Open("A Run.c.pmen", Join({"%a=hi", "@blk{", ">[%]-blk", "}", "ifequ:[%a],hi{", "@blk:eq", "}", "else{", ">ne", "}",
+        Open("A Run.c.pmen", Join({"%a=hi", "@blk{ ", ">[%]-blk", "} ", "ifequ:[%a],hi{", "@blk:eq", "}", "else{", ">ne", "}",
                                    "ifnull:[%a]{", ">null", "}", "else{", ">notnull", "}",
                                    "%lines=x[%crlf]y[%crlf]", "foreachline:lines{", ">[%line][%lineno]", "}",
                                    "makedir:sub", "write:a,sub\f.txt", "read:r,sub\f.txt", "filerename:sub\f.txt,g.txt",

@@ -38,10 +38,15 @@ Public Class J47HelperTests
                                                                l.ButtonOK.PerformClick()
                                                            End Sub)
                              detail(Form編集入力.機能.ファイルリンク)
+                             Ui.WhenShown(Of FormLinkList)(Sub(l)  ' opened again on the linked file, which it selects
+                                                               r.Add(l.ListBoxFiles.SelectedIndex.ToString)
+                                                               l.Close()
+                                                           End Sub)
+                             ed.Button編集詳細.PerformClick()
                              ed.Close()
                              Return r
                          End Function)
-        Assert.Equal({"Run|Ctrl+F5 abc", "Sub|\Sub", "x|\Sub\x.txt"}, got)
+        Assert.Equal({"Run|Ctrl+F5 abc", "Sub|\Sub", "x|\Sub\x.txt", "0"}, got)
         Assert.Empty(Ui.Boxes)
     End Sub
 
@@ -64,6 +69,8 @@ Public Class J47HelperTests
                                               g.Rows(2).Selected = True
                                               g.Rows(3).Selected = True
                                               Key(g, Keys.Control Or Keys.D)
+                                              Clipboard.SetText("D four")  ' a line with no line break
+                                              at(1, Keys.V)    ' one four _
                                               f.ButtonOK.PerformClick()
                                           End Sub)
         Dim got = Ui.Run(Function()
@@ -74,7 +81,7 @@ Public Class J47HelperTests
                              Return r
                          End Function)
         Assert.Equal("B two" & vbTab & "c2" & vbCrLf, clip)
-        Assert.Equal("A one" & vbTab & "c1" & vbCrLf & " " & vbTab & vbCrLf, got)
+        Assert.Equal("A one" & vbTab & "c1" & vbCrLf & "D four" & vbTab & vbCrLf & " " & vbTab & vbCrLf, got)
         Assert.Empty(Ui.Boxes)
     End Sub
 
@@ -120,7 +127,10 @@ Public Class J47HelperTests
                                                               c.ButtonOK.PerformClick()
                                                           End Sub
                                    End Sub)
+        Dim down As Exception = Nothing
         Ui.WhenShown(Of FormFont)(Sub(f)
+                                      f.ListBox1.Items.Clear()  ' as with ALL off and no name outside space..z
+                                      Try : f.Button_down.PerformClick() : Catch ex As Exception : down = ex : End Try
                                       f.CheckBoxALL.Checked = True
                                       f.ListBox1.SelectedIndex = 0
                                       f.Button_OK.PerformClick()
@@ -135,6 +145,7 @@ Public Class J47HelperTests
                               swatch.Close()
                               Return New System.Drawing.Text.InstalledFontCollection().Families(0).Name
                           End Function)
+        Assert.Null(down)
         Assert.Equal("#100000", typed)
         Assert.Equal({"#0A141E", """" & font & """"}, {CStr(Module1.変文辞書("C")), CStr(Module1.変文辞書("F"))})
         Assert.Empty(Ui.Boxes)

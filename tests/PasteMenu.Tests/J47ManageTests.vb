@@ -91,6 +91,36 @@ Public Class J47ManageTests
         Assert.Empty(Ui.Boxes)
     End Sub
 
+    ' A cancelled overwrite and a failed write keep the editor open, and the item as it was.
+    <Fact>
+    Public Sub ApplyThatWritesNothingKeepsTheEditorAndTheItem()
+        Dim d = NewDir(), item = Path.Combine(d, "A One.p.pmen")
+        File.WriteAllText(item, "1")
+        Ui.WhenShown(Of Form項目追加)(Sub(f) f.Button_文字貼付.PerformClick())
+        Dim kept = Ui.Run(Function()
+                              Dim m = Open(d), r As New List(Of Boolean)
+                              Key(m, Keys.Insert)
+                              With Editor()
+                                  .ComboBox_Key文字.Text = "A"
+                                  .TextBox名前.Text = "One"
+                                  .TextBox内容.Text = "new"
+                                  .Button適用.PerformClick()  ' overwrite? the box is closed: Cancel
+                              End With
+                              r.Add(Application.OpenForms.OfType(Of Form編集入力).Any)
+                              Editor.Close()
+                              Key(m, Keys.F2)
+                              Editor.TextBox順名.Text = "1/"  ' no such folder: the write fails
+                              Editor.Button適用.PerformClick()
+                              r.Add(Application.OpenForms.OfType(Of Form編集入力).Any)
+                              Editor.Close()
+                              Return r
+                          End Function)
+        Assert.Equal({True, True}, kept)
+        Assert.Equal({item}, Directory.GetFiles(d))
+        Assert.Equal("1", File.ReadAllText(item))
+        Assert.Equal(2, Ui.Boxes.Count)
+    End Sub
+
     <Fact>
     Public Sub FolderRenameFollowsRegistrationsOpenMenusAndLinks()
         Dim b = NewDir(), child As FormMenu = Nothing
@@ -133,17 +163,21 @@ Public Class J47ManageTests
 
     <Fact>
     Public Sub CtrlCXVCopyAndMoveFilesBetweenMenus()
-        Dim a = NewDir(), b = NewDir(), c = NewDir()
+        Dim a = NewDir(), b = NewDir(), c = NewDir(), d = NewDir()
         File.WriteAllText(Path.Combine(a, "A One.p.pmen"), "1")
         Ui.Run(Sub()
-                   Dim ma = Open(a), mb = Open(b), mc = Open(c)
+                   Dim ma = Open(a), mb = Open(b), mc = Open(c), md = Open(d)
                    Key(ma, Keys.Control Or Keys.C)
                    Key(mb, Keys.Control Or Keys.V)
                    Key(ma, Keys.Control Or Keys.X)
                    Key(mc, Keys.Control Or Keys.V)
+                   ' A file list that another program put there with no drop effect is copied.
+                   Clipboard.SetDataObject(New DataObject(DataFormats.FileDrop, {Path.Combine(b, "A One.p.pmen")}))
+                   Key(md, Keys.Control Or Keys.V)
                End Sub)
         Assert.Equal("1", File.ReadAllText(Path.Combine(b, "A One.p.pmen")))
         Assert.Equal("1", File.ReadAllText(Path.Combine(c, "A One.p.pmen")))
+        Assert.Equal("1", File.ReadAllText(Path.Combine(d, "A One.p.pmen")))
         Assert.Empty(Directory.GetFiles(a))
         Assert.Empty(Ui.Boxes)
     End Sub

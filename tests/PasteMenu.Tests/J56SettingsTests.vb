@@ -157,6 +157,15 @@ Public Class J56SettingsTests
         Assert.Equal(base, Ui.Run(Function() f1.get基地dir("prog", "Cls")))
         Assert.Empty(File.ReadAllText(list))
         Assert.Empty(Ui.Boxes)
+        ' A file where the program's folder would go: the failed registration is shown.
+        File.WriteAllText(Path.Combine(base, "_Process", "app"), "")
+        Ui.Run(Sub()
+                   soft.ProcessName = "app"
+                   soft.Label作成フォルダ名表示()
+                   soft.Button登録.PerformClick()
+               End Sub)
+        Assert.Single(Ui.Boxes)
+        Ui.Boxes.Clear()
     End Sub
 
     <Fact>
