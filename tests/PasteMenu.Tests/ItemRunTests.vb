@@ -3,10 +3,10 @@
 ''' Items run as the menu runs them (FormMenu.Path実行), from a menu open on a temporary folder, into
 ''' the window that was in front when the menu was called.
 ''' </summary>
-Public Class J3RunTests
+Public Class ItemRunTests
     Implements IDisposable
 
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "pm_j3_" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "pm_run_" & Guid.NewGuid.ToString("N"))
     Private fm As FormMenu
     Private caller As TextBox
 

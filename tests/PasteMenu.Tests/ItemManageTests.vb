@@ -1,6 +1,6 @@
 
-''' <summary>Temporary folders, menus and key presses of the J47 tests; 基本Dir is restored, Ui.Boxes cleared.</summary>
-Public MustInherit Class J47Base
+''' <summary>Temporary folders, menus and key presses for the tests that inherit it; 基本Dir is restored, Ui.Boxes cleared.</summary>
+Public MustInherit Class MenuTestBase
     Implements IDisposable
 
     Private ReadOnly dirs As New List(Of String)
@@ -16,7 +16,7 @@ Public MustInherit Class J47Base
     End Sub
 
     Protected Function NewDir() As String
-        Dim d = Path.Combine(Path.GetTempPath, "j47_" & Guid.NewGuid.ToString("N"))
+        Dim d = Path.Combine(Path.GetTempPath, "pm_manage_" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(d)
         dirs.Add(d)
         Return d
@@ -53,8 +53,8 @@ End Class
 ''' Managing items from a menu: Insert, F2 and Delete through FormMenu's key handler and the editors it
 ''' opens; Ctrl+C/X/V through the shipped _Ctrl items; drops on the menu's list.
 ''' </summary>
-Public Class J47ManageTests
-    Inherits J47Base
+Public Class ItemManageTests
+    Inherits MenuTestBase
 
     <Fact>
     Public Sub InsertF2AndDeleteWriteRenameAndRemoveATextItem()

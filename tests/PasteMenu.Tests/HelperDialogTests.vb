@@ -2,8 +2,8 @@
 ''' The helper dialogs as their callers open them: FormKeyName, FormLinkList and Form_ListBoxEdit from
 ''' Form編集入力's 編集詳細 button; FormColor and FormFont from the batch input's buttons.
 ''' </summary>
-Public Class J47HelperTests
-    Inherits J47Base
+Public Class HelperDialogTests
+    Inherits MenuTestBase
 
     Private Const Rows3 As String = "A one" & vbTab & "c1" & vbCrLf & "B two" & vbTab & "c2" & vbCrLf & "three" & vbCrLf
 

@@ -7,10 +7,10 @@ Imports Microsoft.VisualBasic.ApplicationServices
 ''' it (keys, mouse, sub-menu windows, per-folder position, open chain, hidden items), on a
 ''' temporary base folder. Script items "%hit=..." leave their mark in 変文辞書.
 ''' </summary>
-Public Class J12CallBrowseTests
+Public Class CallAndBrowseTests
     Implements IDisposable
 
-    Private ReadOnly base As String = Path.Combine(Path.GetTempPath(), "j12" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly base As String = Path.Combine(Path.GetTempPath(), "pm_browse_" & Guid.NewGuid.ToString("N"))
     Private savedDir As String, savedProc As C辞書, savedMenus As Menu管理, savedMemory As Cフォルダ毎記憶
     Private caller As Form
 
@@ -75,7 +75,7 @@ Public Class J12CallBrowseTests
 
     <Fact>
     Public Sub HotkeyOpensRegisteredFolderPassesOnInMenuAndSecondStartRuns()
-        Dim t = ModuleApiTests.Caller("pm j12")
+        Dim t = ModuleApiTests.Caller("pm browse")
         caller = t.FindForm
         Dim keys As New List(Of Keys)
         AddHandler t.KeyDown, Sub(s, k) keys.Add(k.KeyData)

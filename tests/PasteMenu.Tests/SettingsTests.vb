@@ -5,10 +5,10 @@ Imports PasteMenu.ModuleMenu管理
 ''' that the menu opens. Items are scripts "%hit=..." so that a run leaves its mark in 変文辞書.
 ''' Each test puts back the user.config files, 基本Dir, Process辞書 and the hotkey.
 ''' </summary>
-Public Class J56SettingsTests
+Public Class SettingsTests
     Implements IDisposable
 
-    Private ReadOnly base As String = Path.Combine(Path.GetTempPath(), "j56" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly base As String = Path.Combine(Path.GetTempPath(), "pm_settings_" & Guid.NewGuid.ToString("N"))
     Private ReadOnly configs As New Dictionary(Of String, String)
     Private ReadOnly f1 As Form1 = Ui.Run(Function() PasteMenu.My.MyProject.Forms.Form1)
     Private fm As FormMenu
@@ -98,7 +98,7 @@ Public Class J56SettingsTests
 
     <Fact>
     Public Sub ChangedHotkeyWorksAtOnce()
-        Dim t = ModuleApiTests.Caller("pm j56 hotkey")
+        Dim t = ModuleApiTests.Caller("pm hotkey")
         Dim keep As New M管理系統  ' the menu the hotkey opens is closed afterwards
         Ui.WhenShown(Of Form基本設定)(Sub(f) f.BeginInvoke(New MethodInvoker(AddressOf f.Button呼び出し定義.PerformClick)))
         Ui.WhenShown(Of Form呼び出し定義)(Sub(f)
@@ -115,7 +115,7 @@ Public Class J56SettingsTests
         ModuleApiTests.Xdo("key ctrl+F8")
         Ui.Pump(1000)
         Ui.Run(Sub() keep.M管理close())
-        Assert.Equal("pm j56 hotkey", Ui.Run(Function() f1.CaptionText))
+        Assert.Equal("pm hotkey", Ui.Run(Function() f1.CaptionText))
         Ui.Run(Sub() S.Reload())
         Assert.Equal(Keys.Control Or Keys.F8, S.key_Hot)
         Assert.Empty(Ui.Boxes)
