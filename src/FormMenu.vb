@@ -170,14 +170,14 @@ Public Class FormMenu
         '★説明書
         Form1.Help()
 
-      Case 65 To 90
+      Case Keys.A To Keys.Z
         'A-Z
         PushedA_Z = True
-      Case 48 To 57
+      Case Keys.D0 To Keys.D9
         '0-9
         PushedA_Z = True
 
-      Case 96 To 105
+      Case Keys.NumPad0 To Keys.NumPad9
         'NumPad0-9
         PushedA_Z = True
 
@@ -331,10 +331,9 @@ Public Class FormMenu
   Public Sub 親form位置調整()
     If Me.is子孫form Then
       Dim off As Size = Me.PointToScreen(New System.Drawing.Point(8, 0)) - Me.Location
-      Dim itemHeight = off.Height
       Dim p As System.Drawing.Point = Me.Location - off
       If 表示Dir = 基本Dir Then
-        p = p + New Size(0, itemHeight * 2)
+        p = p + New Size(0, off.Height * 2)
       End If
       Me.親form.Location = p
       Formを画面内に収める(Me.親form)
@@ -643,7 +642,7 @@ Public Class FormMenu
       End If
     Next GetPath
 
-    imageDirIX = 9
+    imageDirIX = ImageNo_Max
 
     pathArr = IO.Directory.GetFiles(表示Dir)
     For Each GetPath In pathArr
@@ -712,8 +711,8 @@ Public Class FormMenu
   Private Sub setFolderInfo(ByRef fi As fileInfo, ByVal path As String)
     Dim fn As New FileName分解(path, True)
     fi.isDir = True
-    fi.種別 = 0
-    fi.imageIX = 0
+    fi.種別 = 種別_dir
+    fi.imageIX = ImageNo.folder
     fi.keyChar = fn.key名
     fi.dispName = dispName具体化(fn.主名)
     fi.fileName = fn.FileName
@@ -726,24 +725,24 @@ Public Class FormMenu
     Dim sortHead As String = " "
 
     Select Case fn.種別
-      Case 7
+      Case 種別_linkFolder
         ix = getLinkImageIX(path, imageIXP)
-      Case 6
+      Case 種別_linkFile
         ix = getLinkImageIX(path, imageIXP)
 
-      Case 1
-        ix = 1
-      Case 2
-        ix = 2
-      Case 5
-        ix = 3
-      Case 3
+      Case 種別_paste
+        ix = ImageNo.貼
+      Case 種別_cmd
+        ix = ImageNo.Cmd
+      Case 種別_select
+        ix = ImageNo.selec
+      Case 種別_url
         sortHead = "X"
-        ix = 4
-      Case 9
-        ix = 7
-      Case 8
-        ix = 6
+        ix = ImageNo.url
+      Case 種別_form
+        ix = ImageNo.form
+      Case 種別_operation
+        ix = ImageNo.operation
       Case Else
         sortHead = "Z"
         Dim ico As System.Drawing.Icon = System.Drawing.Icon.ExtractAssociatedIcon(path)
@@ -776,15 +775,15 @@ Public Class FormMenu
 
   Private Function getLinkImageIX(ByVal path As String, ByRef imageIXP As Integer) As Integer
     Dim s As String = TextRead(path)
-    If s = "" Then Return 8
+    If s = "" Then Return ImageNo.エラー
     path = path解釈(具体化(s))
-    If IO.Directory.Exists(path) Then Return 0
+    If IO.Directory.Exists(path) Then Return ImageNo.folder
     If System.IO.File.Exists(path) Then
       Dim fi As New FormMenu.fileInfo
       setFileInfo(fi, path, imageIXP)
       Return fi.imageIX
     End If
-    Return 8
+    Return ImageNo.エラー
   End Function
 
   Public Sub listboxの幅計算()
@@ -812,8 +811,7 @@ Public Class FormMenu
     ListBox1.ClientSize = lstbsize
 
     If ListBox1.Items.Count = 0 Then
-      Dim tmpsize As New System.Drawing.Size(lstbsize.Width, ListBox1.ItemHeight)
-      Me.ClientSize = tmpsize
+      Me.ClientSize = New System.Drawing.Size(lstbsize.Width, ListBox1.ItemHeight)
     Else
       Me.ClientSize = lstbsize
     End If
@@ -826,11 +824,11 @@ Public Class FormMenu
       If o1 Is Nothing AndAlso o2 Is Nothing Then Return 0
       If o1 Is Nothing Then Return -1
       If o2 Is Nothing Then Return 1
-      Dim tmp1 As fileInfo = CType(o1, fileInfo)
-      Dim tmp2 As fileInfo = CType(o2, fileInfo)
+      Dim fi1 As fileInfo = CType(o1, fileInfo)
+      Dim fi2 As fileInfo = CType(o2, fileInfo)
 
-      Dim n1 As String = tmp1.sortStr
-      Dim n2 As String = tmp2.sortStr
+      Dim n1 As String = fi1.sortStr
+      Dim n2 As String = fi2.sortStr
 
       If n1 = n2 Then Return 0
       If n1 > n2 Then Return 1
@@ -870,7 +868,7 @@ Public Class FormMenu
     Dim cl As Color
     Dim fcolor As Color
     Select Case fi.imageIX
-      Case 0, 3
+      Case ImageNo.folder, ImageNo.selec
         cl = My.Settings.lbフォルダ背景色
         fcolor = My.Settings.lbフォルダ文字色
       Case Else
@@ -915,8 +913,8 @@ Public Class FormMenu
       p = Me.ImageListWork.Images(fi.imageIX)
       e.Graphics.DrawImage(p, New Rectangle(dx, y + 1, 16, 16))
 
-      If fi.種別 = 6 Or fi.種別 = 7 Then
-        p = Me.ImageListWork.Images(9)
+      If fi.種別 = 種別_linkFile Or fi.種別 = 種別_linkFolder Then
+        p = Me.ImageListWork.Images(ImageNo.矢印10)
         e.Graphics.DrawImage(p, New Rectangle(dx, y + 7, 8, 8))
       End If
 
@@ -1042,12 +1040,10 @@ Public Class FormMenu
   Private Sub ドラッグドロップ処理を開始する()
     Dim fi As fileInfo = Me.FileInfoArr(押した時のix)
     Dim da As DataObject
-    Dim eff As DragDropEffects
     Dim files As String() = New String(0) {}
-    Dim onepath As String = 表示DirPath(fi.fileName)
-    files(0) = onepath
+    files(0) = 表示DirPath(fi.fileName)
     da = New DataObject(DataFormats.FileDrop, files)
-    eff = ListBox1.DoDragDrop(da, DragDropEffects.Copy Or DragDropEffects.Move Or DragDropEffects.Link Or DragDropEffects.Scroll)
+    ListBox1.DoDragDrop(da, DragDropEffects.Copy Or DragDropEffects.Move Or DragDropEffects.Link Or DragDropEffects.Scroll)
   End Sub
 
   Private Sub ListBox1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListBox1.DragDrop
@@ -1150,8 +1146,7 @@ Public Class FormMenu
     Dim fn As New FileName分解(pmanPath, isDir)
     Dim fileName As String = FileName形成(fn.順名, fn.key名, fn.主名, If(isDir, ".f", ".l") & ".pmen")
     Dim pmanLinkPath As String = IO.Path.Combine(Me.表示Dir, fileName)
-    Dim simpled As String = path簡略化_基本(pmanPath)
-    TextWrite(pmanLinkPath, simpled)
+    TextWrite(pmanLinkPath, path簡略化_基本(pmanPath))
     Return pmanLinkPath
   End Function
 
@@ -1212,7 +1207,6 @@ Public Class FormMenu
   Private Function DragDropGetPath(ByVal e As DragEventArgs) As String
     ' copy Or move  Or link
     Dim s() As String
-    Dim path As String
     If e.Data.GetDataPresent(DataFormats.FileDrop) Then
       s = CType(e.Data.GetData("FileDrop", False), String())
 
@@ -1222,8 +1216,7 @@ Public Class FormMenu
       Return ""
 
     ElseIf e.Data.GetDataPresent(DataFormats.Text, True) Then
-      path = CStr(e.Data.GetData(DataFormats.Text, False))
-      Return path
+      Return CStr(e.Data.GetData(DataFormats.Text, False))
     Else
       Return ""
     End If
@@ -1275,7 +1268,7 @@ Public Class FormMenu
 
     End If
     フォルダ読み込み_表示Dir()
-    If killMsg <> "" Then MsgBox(killMsg, 0, "貼り付け")
+    If killMsg <> "" Then MsgBox(killMsg, MsgBoxStyle.OkOnly, "貼り付け")
   End Sub
 
   Private Sub copyFile(ByVal path As String, ByVal newPath As String)
@@ -1392,9 +1385,9 @@ Public Class FormMenu
     Dim fi As fileInfo = Me.FileInfoArr(選択ix)
 
     Select Case fi.種別
-      Case 0
+      Case 種別_dir
         フォルダ変更()
-      Case -1, 3, 4
+      Case 種別_else, 種別_url, 種別_lnk
         file変更()
       Case Else
         txt変更()
@@ -1407,9 +1400,9 @@ Public Class FormMenu
 
     Dim fi As fileInfo = Me.FileInfoArr(選択ix)
     Select Case fi.種別
-      Case 0
+      Case 種別_dir
         フォルダ削除()
-      Case 1, 2, 5, 8, 9
+      Case 種別_paste, 種別_cmd, 種別_select, 種別_operation, 種別_form
         txt削除()
       Case Else
         file削除()
@@ -1419,7 +1412,7 @@ Public Class FormMenu
   Public Sub 項目追加()
 
     Dim fmitem As Form項目追加
-    Dim nowIX As Integer = 1
+    Dim nowIX As Integer = 種別_paste
     If 選択ix >= 0 And 選択ix < Me.FileInfoArr.Count Then
       実行ix = 選択ix
       Dim fi As fileInfo = Me.FileInfoArr(選択ix)
@@ -1434,7 +1427,7 @@ Public Class FormMenu
     Select Case nowIX
       Case -1
         Exit Sub
-      Case 0
+      Case 種別_dir
         フォルダ作成()
       Case Else
         txt編集("作成", nowIX)
@@ -1443,14 +1436,14 @@ Public Class FormMenu
 
 
   Private Sub txt変更()
-    txt編集("変更", 1)
+    txt編集("変更", 種別_paste)
   End Sub
 
   Private Sub txt削除()
-    txt編集("削除", 1)
+    txt編集("削除", 種別_paste)
   End Sub
 
-  Private Sub txt編集(ByVal 処理種別 As String, Optional ByVal txt種別 As Integer = 1)
+  Private Sub txt編集(ByVal 処理種別 As String, Optional ByVal txt種別 As Integer = 種別_paste)
     Dim 初期設定 As Boolean = Not Me.FMフォルダ名編集isOpen And Not Me.fm編集入力isOpen
     If Me.FMフォルダ名編集isOpen Then
       FMフォルダ名編集.close()
@@ -1584,11 +1577,11 @@ Public Class FormMenu
   Private Sub P実行sub(ByVal path As String, ByVal isDir As Boolean)
     Dim fn As New FileName分解(path, isDir)
     Select Case fn.種別
-      Case 0
+      Case 種別_dir
         新窓フォルダ(path, False)
-      Case 7
+      Case 種別_linkFolder
         jumP実行sub(path, True)
-      Case 6
+      Case 種別_linkFile
         jumP実行sub(path, False)
 
       Case Else
