@@ -19,21 +19,21 @@ Module Module実行
         ' Kinds -1, 3 and 4 are opened as processes. All other kinds are read as text, and an
         ' empty file falls back to the main name.
         Select Case f.種別
-            Case -1, 3, 4
+            Case 種別_else, 種別_url, 種別_lnk
                 ProcessStart(path)
-            Case 0, 2
+            Case 種別_dir, 種別_cmd
                 txt = TextRead(path)
                 If txt = "" Then txt = f.主名
                 Text処理(txt, f.種別)
-            Case 1
+            Case 種別_paste
                 txt = TextRead(path)
                 If txt = "" Then txt = f.主名
                 Text処理(txt, f.種別)
-            Case 5
+            Case 種別_select
                 txt = TextRead(path)
                 If txt = "" Then txt = f.主名
                 Text処理(txt, f.種別)
-            Case 8  'code
+            Case 種別_operation  'code
                 txt = TextRead(path)
                 If txt = "" Then txt = f.主名
                 Text処理(txt, f.種別)
@@ -47,18 +47,18 @@ Module Module実行
     Private Sub Text処理(ByVal txt As String, ByVal 種別 As Integer)
         ' Kinds not listed here, and kind 9, do nothing.
         Select Case 種別
-            Case 1
+            Case 種別_paste
                 Dim str As String = GetPaste文字列(txt, 種別)
                 If 中断指示 Then Exit Sub
                 ClipPaste(str)
-            Case 5  'selext
+            Case 種別_select  'selext
                 Dim str As String = GetPaste文字列(txt, 種別)
                 If 中断指示 Then Exit Sub
                 ClipPaste(str)
-            Case 2
+            Case 種別_cmd
                 Command処理(txt)
-            Case 9
-            Case 8
+            Case 種別_form
+            Case 種別_operation
                 'コードの直接操作？
                 FM_実行menu.操作機能(txt)
         End Select
@@ -67,13 +67,13 @@ Module Module実行
     Public Function GetPaste文字列(ByVal [text] As String, ByVal 種別 As Integer) As String
         'GetPaste文字列     実行された時に表示する文字列
         Select Case 種別
-            Case 1
+            Case 種別_paste
                 Return 具体化([text])
-            Case 2
+            Case 種別_cmd
                 Return ""
-            Case 4
+            Case 種別_lnk
                 Return ""
-            Case 5  'select
+            Case 種別_select  'select
                 Return [GetSelect文字列]([text])
         End Select
         Return ""
@@ -158,7 +158,6 @@ Module Module実行
         IF結果 = 一時IF結果
     End Sub
     Private Sub cmd行処理(ByVal lineCmd As String, ByVal sublines As String)
-        Dim sendstring As String = ""
         Dim line As String = Mid(lineCmd, 2)
         '
         Select Case Left(lineCmd.TrimStart, 1)
@@ -205,7 +204,6 @@ Module Module実行
         command1 = args2.具体化item(0)
         command2 = args2.具体化item(1)
         command3 = args2.具体化item(2)
-        Dim count As Integer = args2.Count
         '
         Select Case cmd
             Case "foreground", "fg"
@@ -358,8 +356,8 @@ Module Module実行
         '==============================
         Dim sp As New 抽象split2(para, ":"c)
         Dim 関文名 As String = 具体化(sp.前半)
-        Dim newDev As String = 具体化(sp.後半)
-        関文command(関文名, newDev)
+        Dim 引値 As String = 具体化(sp.後半)
+        関文command(関文名, 引値)
     End Sub
     Public Function 関文command(ByVal 関文名 As String, ByVal newDefaultValue As String) As Boolean
         If 関文辞書.ContainsKey(関文名) = False Then
@@ -592,16 +590,16 @@ Module Module実行
             編集用path = path
             ' For kinds other than 1, 2 and 5, OK stays False and nothing runs.
             Select Case f.種別
-                Case 1  ' "1.txt"},   'str
+                Case 種別_paste  ' "1.txt"},   'str
                     File関文Return値 = 具体化(txt)
                     OK = (中断指示 = False)
-                Case 2    ' "2.cmd"},   'code
+                Case 種別_cmd    ' "2.cmd"},   'code
                     Command処理(txt)
                     ' Return値 is module-wide, so a script that never runs "return" hands back
                     ' whatever value an earlier script left there.
                     File関文Return値 = Return値
                     OK = (中断指示 = False)
-                Case 5    '.sel"},   'selext
+                Case 種別_select    '.sel"},   'selext
                     OK = Select実行(path, txt, f.主名)
             End Select
             編集用path = s.Pop

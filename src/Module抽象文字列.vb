@@ -5,8 +5,7 @@ Module Module抽象文字列
     ''' text中の[ ]を 関数とみなし 具体化処理関数を呼ぶ。
     ''' </summary>
     Public Function 具体化(ByVal text As String) As String
-        Dim ct As New ClassChgText(text)
-        Dim c As ClassChgText = ct
+        Dim c As New ClassChgText(text)
         Dim rtnstr As String
 
         ' Each tag's result is appended to the output buffer and scanning resumes after the tag,
@@ -73,7 +72,7 @@ Module Module抽象文字列
 
 
     Private Function 文法解析_抽象表記(ByVal cmdString As String) As String
-        Dim wk1 As String
+        Dim arg As String
         ' "[%]" yields DefaultValue.
         If cmdString = "" Then
             Return DefaultValue
@@ -105,18 +104,18 @@ Module Module抽象文字列
                     Return cmdString
                 End If
 
-                wk1 = Mid(cmdString, 2)
+                arg = Mid(cmdString, 2)
 
                 Select Case ch1
 
                     Case "#"c
-                        Return 数値化(具体化(wk1)).ToString
+                        Return 数値化(具体化(arg)).ToString
 
                     Case "$"c
-                        Return TextFile(wk1)
+                        Return TextFile(arg)
 
                     Case "@"c
-                        Return 関文(wk1)
+                        Return 関文(arg)
 
                     Case "["c
                         ' For "[%[%x]]" the whole text, brackets included, is passed on, so the
@@ -128,7 +127,7 @@ Module Module抽象文字列
                     ' "[%=text]" sets the value that "[%]" and blank variable names return; it
                     ' outputs nothing.
                     Case "="c
-                        DefaultValue = 具体化(wk1)
+                        DefaultValue = 具体化(arg)
                         Return ""
                 End Select
 
@@ -345,21 +344,21 @@ Module Module抽象文字列
     End Function
 
     ''' <summary>
-    ''' コマンド引数戻り値としてstr1のstr2,str3にて示す部分を返す
+    ''' コマンド引数戻り値として文字列の開始位置,長さにて示す部分を返す
     ''' </summary>
-    ''' <param name="str1">対象となる文字列 </param>
-    ''' <param name="str2">引き出し開始位置 </param>
-    ''' <param name="str3">長さ　（省略可）</param>
+    ''' <param name="文字列">対象となる文字列 </param>
+    ''' <param name="開始位置">引き出し開始位置 </param>
+    ''' <param name="長さ">長さ　（省略可）</param>
     ''' <returns>指定された文字列</returns>
-    Private Function Mid関数(ByVal str1 As Object, ByVal str2 As Object, ByVal str3 As Object) As String
+    Private Function Mid関数(ByVal 文字列 As Object, ByVal 開始位置 As Object, ByVal 長さ As Object) As String
         Dim p1 As Double
-        p1 = 数値化(str2)
+        p1 = 数値化(開始位置)
         ' Start is 1-based: "123456" with start 2 gives "23456", and with length 3 gives "234".
-        If str3 = "" Then
-            Return Mid(CStr(str1), p1)
+        If 長さ = "" Then
+            Return Mid(CStr(文字列), p1)
         End If
-        Dim p2 As Double = 数値化(CStr(str3))
-        Return Mid(CStr(str1), CInt(p1), CInt(p2))
+        Dim p2 As Double = 数値化(CStr(長さ))
+        Return Mid(CStr(文字列), CInt(p1), CInt(p2))
     End Function
 
     Private Function FilesList(ByVal フォルダパス As String, ByVal サーチパターン As String) As String
@@ -521,16 +520,16 @@ Module Module抽象文字列
         If Clipboard.ContainsFileDropList = False Then
             Return ""
         End If
-        Dim obj As System.Collections.Specialized.StringCollection = Clipboard.GetFileDropList
-        Dim n As Integer = obj.Count
+        Dim files As System.Collections.Specialized.StringCollection = Clipboard.GetFileDropList
+        Dim n As Integer = files.Count
         If n = 0 Then
             Return ""
         End If
         Dim wk As New System.Text.StringBuilder
         Dim file As String
         ' Paths are joined by CRLF, with none after the last.
-        For i As Integer = 0 To obj.Count - 1
-            file = obj(i)
+        For i As Integer = 0 To files.Count - 1
+            file = files(i)
             If i > 0 Then
                 wk.Append(vbCrLf)
             End If
@@ -617,8 +616,7 @@ Module Module抽象文字列
         Dim fileName As String = 具体化(param)
         fileName = path解釈(fileName)
 
-        Dim wk1 As String = TextRead(fileName)
-        Return 具体化(wk1)
+        Return 具体化(TextRead(fileName))
     End Function
 
     Public Function DoStrConv(ByVal 文字列 As String, ByVal 変換種別 As String) As String
@@ -667,10 +665,9 @@ Module Module抽象文字列
         If IsNumeric(計算式) Then
             Return CDbl(計算式)
         End If
-        Dim clad As New mcCalc
+        Dim calc As New mcCalc
 
-        Dim ans As Double = clad.evaluate(計算式)
-        Return ans
+        Return calc.evaluate(計算式)
 
     End Function
 
@@ -712,7 +709,6 @@ Module Module抽象文字列
 
     Private Function VolNameToDrive(ByVal volName As String) As String
         Dim vLabel As String = volName.ToLower
-        Dim strOut As String
         Try
             Dim drive As IO.DriveInfo() = IO.DriveInfo.GetDrives
             For Each d As IO.DriveInfo In drive
@@ -721,8 +717,7 @@ Module Module抽象文字列
                 If d.IsReady = False Then Continue For
                 Dim vl As String = d.VolumeLabel.ToLower
                 If vl = vLabel Then
-                    strOut = d.Name
-                    Return strOut
+                    Return d.Name
                 End If
             Next
         Catch ex As Exception
@@ -788,10 +783,10 @@ Module Module抽象文字列
     ''' </summary>
     Public Function 機種依存文字置換(ByVal 対象文字 As String) As String
 
-        Dim sjis_int As Integer = AscW(対象文字)
+        Dim code As Integer = AscW(対象文字)
         ' Keeps the code in 0 to 65535 so the reference is never negative; "①" becomes "&#9312;".
-        If sjis_int < 0 Then sjis_int += 65536
-        Return "&#" & sjis_int & ";"
+        If code < 0 Then code += 65536
+        Return "&#" & code & ";"
     End Function
 
     Private Function TimeStamp(ByVal path As String, ByVal 書式 As String, ByVal 種別 As String) As String
