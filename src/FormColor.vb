@@ -85,7 +85,7 @@ Public Class FormColor
         Dim dr As DialogResult
 
 
-        cd.Color = FromAGB(TextBox_RGB.Text)
+        cd.Color = FromRGB(TextBox_RGB.Text)
         cd.SolidColorOnly = False
         dr = cd.ShowDialog()
         If dr = Windows.Forms.DialogResult.OK Then
@@ -103,7 +103,7 @@ Public Class FormColor
         If Me.TextBox_RGB.Focused Then
             Dim cl As Color
 
-            cl = FromAGB(TextBox_RGB.Text)
+            cl = FromRGB(TextBox_RGB.Text)
             色設定(cl)
         End If
     End Sub

@@ -87,19 +87,19 @@ Public Class Form変文一括入力
 
                 Dim 行名 As String = ""
                 Dim 記述1 As String = s
-                Dim the As String
+                Dim 区切り As String
                 Select Case 種別
                     Case "A", "%"
-                        the = "="
+                        区切り = "="
                     Case "'"
-                        the = "|"
+                        区切り = "|"
                     Case Else
-                        the = ""
+                        区切り = ""
                 End Select
                 ' A and % rows split name from text at "=", and ' rows at "|". A line without its
                 ' separator gets no name and keeps the whole line, marker included, as its text.
-                If the <> "" Then
-                    Dim s2 As New Split2(s, the)
+                If 区切り <> "" Then
+                    Dim s2 As New Split2(s, 区切り)
                     If s2.区切りが在った Then
                         行名 = s2.前半.Trim
                         記述1 = s2.後半()
@@ -398,14 +398,14 @@ Public Class Form変文一括入力
         Module抽象文字列.編集用path = path
 
         Select Case FName.種別
-            Case 1
+            Case 種別_paste
                 Text = Module抽象文字列.具体化(内容)
                 実行 = True
-            Case 2
+            Case 種別_cmd
                 Call Command処理(内容)
                 Text = Return値
                 実行 = True
-            Case 5
+            Case 種別_select
                 実行 = Select実行(path, 内容, FName.主名, Text)
         End Select
         Module抽象文字列.編集用path = e編集
@@ -463,7 +463,7 @@ Public Class Form変文一括入力
 
     Private Function Color_input2(ByRef Text As String) As Boolean
 
-        Dim c As Color = FromAGB(Text)
+        Dim c As Color = FromRGB(Text)
         Dim fm As New FormColor()
         With fm
             .色 = c
@@ -510,10 +510,9 @@ Public Class Form変文一括入力
             If Text = "" Then
                 Path = 前面ExplorerのDir()
             Else
-                Dim temp As String = Text
-                If File.Exists(temp) Then
-                    .FileName = temp
-                    Path = System.IO.Path.GetDirectoryName(temp)
+                If File.Exists(Text) Then
+                    .FileName = Text
+                    Path = System.IO.Path.GetDirectoryName(Text)
                 End If
             End If
             .Title = 名
@@ -549,10 +548,8 @@ Public Class Form変文一括入力
     Private Function Folder_path(ByRef Text As String, ByVal 名 As String) As Boolean
         Dim FolderBrowserDialog1 As New FolderBrowserDialog
         With FolderBrowserDialog1
-            Dim temp As String
-            temp = Text
-            If System.IO.Directory.Exists(temp) Then
-                .SelectedPath = temp
+            If System.IO.Directory.Exists(Text) Then
+                .SelectedPath = Text
             End If
 
             .Description = 名
@@ -1303,31 +1300,29 @@ Public Class Form変文一括入力
 
                 s0 = word.TrimStart()
 
-                Dim ww As String
-                Dim s1 As String
+                Dim 残り As String
 
                 Dim 先頭1 As String = Mid(s0, 1, 1)
-                ww = Mid(s0, 2)
+                残り = Mid(s0, 2)
 
                 ' Example: "l:a,b" gives Typ "L" and Str "a,b", and "R:" maps to GR. A word
                 ' matching nothing becomes a static label holding the untrimmed word.
                 Select Case 先頭1
                     Case "'"
                         Typ = "M"
-                        Str = ww
+                        Str = 残り
                     Case "\"
                         Typ = "\"
-                        Str = ww
+                        Str = 残り
                     Case ":"
                         Typ = "S"
-                        Str = ww
+                        Str = 残り
                     Case "?"
                         Typ = "?"
-                        Str = ww
+                        Str = 残り
                     Case Else
                         If Mid(s0, 2, 1) = ":" Then
-                            s1 = Mid(s0, 1, 1).ToUpper()
-                            Typ = s1
+                            Typ = Mid(s0, 1, 1).ToUpper()
                             If Typ = "R" Then Typ = "GR"
                             Str = Mid(s0, 3)
                         Else

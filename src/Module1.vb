@@ -190,8 +190,7 @@ Module Module1
   Public Sub Formマウス位置に配置(ByVal fm As Form)
     Dim location As Point = Cursor.Position
     Dim size As New Size(fm.Width * 0.5, fm.Height * 0.5)
-    Dim center As Point = location - size
-    fm.Location = center
+    fm.Location = location - size
   End Sub
 
   ''' <summary>
@@ -291,10 +290,10 @@ Module Module1
   ''' <summary>
   ''' Caption text width plus one caption button width, never below 152 pixels.
   ''' </summary>
-  Public Function 最低必要ウィンドウ幅(ByVal tite As String) As Integer
-    Dim fm As Font = SystemFonts.CaptionFont
-    Dim myRect As Size = TextRenderer.MeasureText(tite, fm)
-    Dim ret As Integer = myRect.Width + SystemInformation.CaptionButtonSize.Width
+  Public Function 最低必要ウィンドウ幅(ByVal title As String) As Integer
+    Dim captionFont As Font = SystemFonts.CaptionFont
+    Dim textSize As Size = TextRenderer.MeasureText(title, captionFont)
+    Dim ret As Integer = textSize.Width + SystemInformation.CaptionButtonSize.Width
 
     Return Math.Max(152, ret)
   End Function
@@ -901,12 +900,11 @@ Module Module1
     With cd1
       ' On cancel the dialog keeps the color set here, so the input color is returned in HTML
       ' form.
-      .Color = FromAGB(色名)
+      .Color = FromRGB(色名)
       .SolidColorOnly = False
       .ShowDialog()
 
-      Dim c As System.Drawing.Color = .Color
-      Return Drawing.ColorTranslator.ToHtml(c)
+      Return Drawing.ColorTranslator.ToHtml(.Color)
 
     End With
 
@@ -1018,14 +1016,13 @@ Module Module1
   End Sub
 
   'rgb形式の16進数文字列をColorに変換
-  Public Function FromAGB(ByVal rgb As String) As Color
+  Public Function FromRGB(ByVal rgb As String) As Color
 
     '"#000000"形式の場合Color.FromHtmlでは変換できない  不思議
     Try
       ' Accepts what ColorTranslator.FromHtml accepts. On an error the function returns Color's
       ' default value, Color.Empty.
-      Dim cl As Color = Drawing.ColorTranslator.FromHtml(rgb)
-      Return cl
+      Return Drawing.ColorTranslator.FromHtml(rgb)
     Catch ex As Exception
     End Try
 
@@ -1232,8 +1229,6 @@ Module Module1
 
       Me.順名 = ""
       Me.key名 = ""
-
-      Dim c As Char = Left(Me.主名, 1)
 
       ' 順名 is one or two characters followed by ";", the length 順名整形 allows.
       If Mid(Me.主名, 2, 1) = ";" Then
@@ -1455,25 +1450,25 @@ L1:   Me.副張子 = ""
     ''' Every value that starts with oldValue has that prefix replaced; see Path所属変更.
     ''' </summary>
     Public Overridable Sub ReNameAll(ByVal oldValue As String, ByVal newValue As String)
-      Dim delK As New List(Of String)
+      Dim 変更K As New List(Of String)
       Dim 文字列変換 As New Path所属変更(oldValue, newValue)
 
       For Each kvp As KeyValuePair(Of String, String) In 辞書
         Dim k As String = kvp.Key
         Dim v As String = kvp.Value
         If 文字列変換.該当(v) Then
-          delK.Add(k)
+          変更K.Add(k)
         End If
       Next
 
       ' Keys are collected first and changed afterwards, because assigning to a Dictionary while
       ' enumerating it throws.
-      If delK.Count > 0 Then
+      If 変更K.Count > 0 Then
         Dim ix As Integer
-        For ix = 0 To (delK.Count - 1)
-          Dim k As String = delK(ix)
-          Dim 新value As String = 辞書(k)
-          辞書(k) = 文字列変換.getNewPath(新value)
+        For ix = 0 To (変更K.Count - 1)
+          Dim k As String = 変更K(ix)
+          Dim 旧value As String = 辞書(k)
+          辞書(k) = 文字列変換.getNewPath(旧value)
         Next
         ' The file is rewritten only when at least one value changed.
         Me.write()
@@ -1662,7 +1657,7 @@ L1:   Me.副張子 = ""
 
       If Mid(s, 2, 1) = " " Then
         Dim k = Mid(s, 1, 1)
-        Select Case CType(AscW(k), Integer)
+        Select Case AscW(k)
           Case AscW("A"c) To AscW("Z"c) : Key類 = "A"c
           Case AscW("0"c) To AscW("9"c) : Key類 = "0"c
           Case Else : Key類 = " "c
