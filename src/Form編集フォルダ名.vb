@@ -198,7 +198,7 @@ Public Class Form編集フォルダ名
         Return FileName形成(TextBox順名.Text, ComboBox_Key文字.Text, TextBox名前.Text, Label拡張子.Text)
     End Function
     Private Sub reName(ByVal isDir As Boolean)
-        Dim alias新, alias元 As String
+        Dim alias新 As String
         Dim newPath, oldPath As String
         alias新 = getFileName()
         ' An empty or unchanged name returns without touching the disk.
@@ -318,13 +318,13 @@ Public Class Form編集フォルダ名
 
     End Sub
     ''' <summary>
-    ''' job ".f" gives the pattern "*.f.pmen", searched in every folder under 基本Dir.
+    ''' 副張子 ".f" gives the pattern "*.f.pmen", searched in every folder under 基本Dir.
     ''' </summary>
-    Private Sub LinkFilesLink変更sub(ByVal PS As Path所属変更, ByVal job As String)
+    Private Sub LinkFilesLink変更sub(ByVal PS As Path所属変更, ByVal 副張子 As String)
         '+-------------------------------------------------------
         '| 渡された newDir変更に関する書込み
         '+-------------------------------------------------------
-        Dim files() As String = IO.Directory.GetFiles(基本Dir, "*" & job & ".pmen", IO.SearchOption.AllDirectories)
+        Dim files() As String = IO.Directory.GetFiles(基本Dir, "*" & 副張子 & ".pmen", IO.SearchOption.AllDirectories)
         Dim rText, path As String
         For Each menuF As String In files
             rText = TextRead(menuF)

@@ -131,7 +131,7 @@ Public Class Form編集入力
         Module1.マウスカーソル位置指定(マウス位置保存)
 
         Select Case Txt種別
-            Case 6, 7, 8
+            Case 種別_linkFile, 種別_linkFolder, 種別_operation
             Case Else
                 If My.Settings.編集size <> Me.Size Then
                     My.Settings.編集size = Me.Size
@@ -191,7 +191,7 @@ Public Class Form編集入力
         End If
 
         Select Case Txt種別
-            Case 6, 7, 8
+            Case 種別_linkFile, 種別_linkFolder, 種別_operation
                 TextBox内容.Multiline = False
                 Me.Size = New Size(Me.Size.Width, Me.MinimumSize.Height)
             Case Else
@@ -200,15 +200,15 @@ Public Class Form編集入力
         End Select
 
         Select Case Txt種別
-            Case 2
+            Case 種別_cmd
                 ComboBox機能.SelectedIndex = 機能.コマンド実行
-            Case 8
+            Case 種別_operation
                 ComboBox機能.SelectedIndex = 機能.操作機能
-            Case 7
+            Case 種別_linkFolder
                 ComboBox機能.SelectedIndex = 機能.フォルダリンク
-            Case 6
+            Case 種別_linkFile
                 ComboBox機能.SelectedIndex = 機能.ファイルリンク
-            Case 5
+            Case 種別_select
                 ComboBox機能.SelectedIndex = 機能.選択貼り付け
             Case Else
                 ComboBox機能.SelectedIndex = 機能.テキスト貼付
@@ -356,9 +356,9 @@ Public Class Form編集入力
 
 
     Private Function 削除() As Boolean
-        Dim mingPath As String = 編集DirPath(FileName)
+        Dim path As String = 編集DirPath(FileName)
         Try
-            My.Computer.FileSystem.DeleteFile(mingPath, FileIO.UIOption.OnlyErrorDialogs,
+            My.Computer.FileSystem.DeleteFile(path, FileIO.UIOption.OnlyErrorDialogs,
                                   FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "delete file error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -377,33 +377,33 @@ Public Class Form編集入力
     Private Sub 機能別設定()
 
         Dim 機能Index As Integer = ComboBox機能.SelectedIndex
-        Dim sender As String = ""
+        Dim 詳細名 As String = ""
         Button編集詳細.Visible = (機能Index = 機能.フォルダリンク) Or (機能Index = 機能.ファイルリンク)
         Dim 編集color As Color = Color.Honeydew
 
         Select Case 機能Index
             Case 機能.テキスト貼付
                 編集color = Color.FromArgb(238, 255, 239)
-                sender = "機能テスト"
+                詳細名 = "機能テスト"
             Case 機能.コマンド実行
                 編集color = Color.FromArgb(223, 239, 255)
-                sender = "キー名入力"
+                詳細名 = "キー名入力"
             Case 機能.選択貼り付け
                 編集color = Color.FromArgb(255, 250, 236)
-                sender = "リスト入力"
+                詳細名 = "リスト入力"
             Case 機能.フォルダリンク
                 編集color = Color.FromArgb(255, 255, 221)
-                sender = "フォルダリンク設定"
+                詳細名 = "フォルダリンク設定"
             Case 機能.ファイルリンク
                 編集color = Color.FromArgb(234, 234, 234)
-                sender = "ファイルリンク設定"
+                詳細名 = "ファイルリンク設定"
             Case 機能.操作機能
                 編集color = Color.FromArgb(255, 204, 204)
-                sender = "操作機能設定"
+                詳細名 = "操作機能設定"
         End Select
-        Button編集詳細.Text = sender + "(&G)"
-        Button編集詳細.Visible = (sender <> "")
-        Me.編集詳細ToolStripMenuItem.Text = "G " + sender
+        Button編集詳細.Text = 詳細名 + "(&G)"
+        Button編集詳細.Visible = (詳細名 <> "")
+        Me.編集詳細ToolStripMenuItem.Text = "G " + 詳細名
 
         Me.BackColor = 編集color
         Me.ComboBox機能.BackColor = 編集color
@@ -578,7 +578,7 @@ Public Class Form編集入力
 
 
     Private Sub TextBox名前_KeyPress(ByVal sender As Object, ByVal ev As KeyPressEventArgs) Handles TextBox名前.KeyPress
-        If CType(ev.KeyChar, String) = vbCr Then
+        If ev.KeyChar = vbCr Then
             TextBox内容.Select()
         End If
 
@@ -632,7 +632,7 @@ Public Class Form編集入力
 
     Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal ev As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         With Me.TextBox内容
-            Dim 範囲指定されてます As Boolean = CType(.SelectionLength > 0, Boolean)
+            Dim 範囲指定されてます As Boolean = .SelectionLength > 0
             Me.CコピーToolStripMenuItem.Enabled = 範囲指定されてます
             Me.X切取りToolStripMenuItem.Enabled = 範囲指定されてます
         End With

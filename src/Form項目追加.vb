@@ -8,22 +8,22 @@ Public Class Form項目追加
         Dim ボタン As Button
         ' Kinds not listed here, such as 3 or 4, preselect text paste.
         Select Case 初期指定種別
-            Case 0
+            Case 種別_dir
             ボタン = Buttonフォルダ
 
-        Case 1
+        Case 種別_paste
             ボタン = Button_文字貼付
 
-        Case 5
+        Case 種別_select
             ボタン = Button選択貼付
 
-        Case 2
+        Case 種別_cmd
             ボタン = Buttonコマンド
 
-        Case 6
+        Case 種別_linkFile
             ボタン = Buttonリンクファイル
 
-        Case 7
+        Case 種別_linkFolder
             ボタン = Buttonリンクフォルダ
         Case Else
             ボタン = Button_文字貼付
@@ -38,17 +38,17 @@ Public Class Form項目追加
         ' routes keys here first.
         Select Case Char.ToUpper(e.KeyChar)
             Case "A"c
-                命令種別 = 1
+                命令種別 = 種別_paste
             Case "B"c
-                命令種別 = 5
+                命令種別 = 種別_select
             Case "C"c
-                命令種別 = 2
+                命令種別 = 種別_cmd
             Case "D"c
-                命令種別 = 6
+                命令種別 = 種別_linkFile
             Case "E"c
-                命令種別 = 7
+                命令種別 = 種別_linkFolder
             Case "F"c
-                命令種別 = 0
+                命令種別 = 種別_dir
             ' Any other key closes the form as a cancel.
             Case Else
                 命令種別 = -1
@@ -57,24 +57,24 @@ Public Class Form項目追加
     End Sub
 
     Private Sub Button_文字貼付_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_文字貼付.Click
-        Endrtn(1)
+        Endrtn(種別_paste)
     End Sub
 
     Private Sub Buttonコマンド_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonコマンド.Click
-        Endrtn(2)
+        Endrtn(種別_cmd)
     End Sub
     Private Sub Button選択貼付_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button選択貼付.Click
-        Endrtn(5)
+        Endrtn(種別_select)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonリンクフォルダ.Click
-        Endrtn(7)
+        Endrtn(種別_linkFolder)
     End Sub
     Private Sub Buttonフォルダ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonフォルダ.Click
-        Endrtn(0)
+        Endrtn(種別_dir)
     End Sub
     Private Sub Buttonファイルリンク_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buttonリンクファイル.Click
-        Endrtn(6)
+        Endrtn(種別_linkFile)
     End Sub
 
     ''' <summary>
