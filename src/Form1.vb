@@ -345,13 +345,13 @@ Public Class Form1
     '-------------------------------------------------------------------------------------------------
     Dim Hot_CtrlShift As Boolean
     Private Sub TimerK_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerK.Tick
-        Dim binary As Keys
-        binary = Control.ModifierKeys
+        Dim modifiers As Keys
+        modifiers = Control.ModifierKeys
         ' This polls the modifier state on every tick. The menu keeps being asked for while
         ' Ctrl+Shift is held.
         If Hot_CtrlShift Then
-            Dim Ctrl As Boolean = (binary And Keys.Control) = Keys.Control
-            Dim Shift As Boolean = (binary And Keys.Shift) = Keys.Shift
+            Dim Ctrl As Boolean = (modifiers And Keys.Control) = Keys.Control
+            Dim Shift As Boolean = (modifiers And Keys.Shift) = Keys.Shift
             If Ctrl And Shift Then
                 MenuActive()
             End If

@@ -70,7 +70,7 @@ Public Class FormLinkList
         ' Mid is 1-based, so the start falls on the first character after the base folder and its
         ' separator. For example, a base of length 4 gives a start of 6, which turns base & "\b\c"
         ' into "b\c".
-        Dim basedirname As Integer = Len(基本Dir) + 2 '基本Dir+"\"+次の文字までのオフセット
+        Dim kpathStart As Integer = Len(基本Dir) + 2 '基本Dir+"\"+次の文字までのオフセット
         '表示用 Listのをクリア
         Kfolders.Clear()
         '基本Dirを代入
@@ -81,7 +81,7 @@ Public Class FormLinkList
         For Each item As String In dirs
             'basedir以降 基本Dirからの相対パスを代入
             Dim kpath As String
-            kpath = Mid(item, basedirname)
+            kpath = Mid(item, kpathStart)
             Kfolders.Add(kpath)
             lb.Items.Add(表示用文字列に変換(kpath))
         Next

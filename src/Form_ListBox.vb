@@ -110,9 +110,8 @@ Public Class Form_ListBox
     Private Sub Form_ListBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
         Select Case e.KeyData
-            ' These are Keys.A to Keys.Z and Keys.D0 to Keys.D9. KeyData includes modifiers, so
-            ' Shift or Ctrl with a letter does not match.
-            Case 65 To 90, 48 To 57, Keys.NumPad0 To Keys.NumPad9
+            ' KeyData includes modifiers, so Shift or Ctrl with a letter does not match.
+            Case Keys.A To Keys.Z, Keys.D0 To Keys.D9, Keys.NumPad0 To Keys.NumPad9
                 AZisPushed = True
                 ' Mono's type-ahead raises no SelectedIndexChanged for the row already selected (the
                 ' one under the pointer, say); Windows' does, so it is raised here.

@@ -20,12 +20,12 @@ Public Class Form_ListBoxEdit
 
         For Each s As String In rowstr
             If s = "" Then Continue For
-            Dim abj As New Listbox項目解釈(s)
+            Dim 項目 As New Listbox項目解釈(s)
             Dim dr As DataRow
             dr = dt.NewRow
-            dr(0) = abj.Key
-            dr(1) = abj.表示文字列
-            dr(2) = abj.コメント
+            dr(0) = 項目.Key
+            dr(1) = 項目.表示文字列
+            dr(2) = 項目.コメント
 
             dt.Rows.Add(dr)
         Next
@@ -149,9 +149,9 @@ Public Class Form_ListBoxEdit
     Private Function getRowString(ByVal r As DataGridViewRow) As String
         If r.IsNewRow Then Return "" ' 新規行DataGridView's new row stands for no list row under Mono
         Dim key As String = r.DataBoundItem(0).ToString
-        Dim fn As String = r.DataBoundItem(1).ToString
+        Dim value As String = r.DataBoundItem(1).ToString
         Dim comment As String = r.DataBoundItem(2).ToString
-        Return listbox項目文字化(key, fn, comment) + vbCrLf
+        Return listbox項目文字化(key, value, comment) + vbCrLf
     End Function
 
     Private Function getRowStrings(ByVal i_from As Integer, ByVal i_to As Integer) As String
@@ -177,7 +177,6 @@ Public Class Form_ListBoxEdit
 
         Dim sb As New StringBuilder
         Dim cidx As Integer
-        Dim sp As String
         With DataGridView1
             cidx = .CurrentRow.Index
             If cidx > 0 Then
@@ -187,8 +186,7 @@ Public Class Form_ListBoxEdit
             sb.Append(value)
             If Not value.EndsWith(vbCrLf) Then sb.Append(vbCrLf) ' the last pasted line stays a row of its own
             ' Stops at RowCount - 2 so the grid's trailing new-row placeholder is not written out.
-            sp = getRowStrings(cidx, .RowCount - 2)
-            sb.Append(sp)
+            sb.Append(getRowStrings(cidx, .RowCount - 2))
         End With
         リストdata = sb.ToString
         dataMake()

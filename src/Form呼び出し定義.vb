@@ -76,27 +76,27 @@ Public Class Form呼び出し定義
 
         TextBox_key.Text = Key_Code.ToString  ' キー名を取得           
 
-        Dim hote03 As String = ""
+        Dim 修飾キー名 As String = ""
         If (key_Hot And Keys.Shift) = Keys.Shift Then
-            hote03 = "+Shift"
+            修飾キー名 = "+Shift"
         End If
         If (key_Hot And Keys.Control) = Keys.Control Then
-            hote03 = hote03 & "+Ctrl"
+            修飾キー名 = 修飾キー名 & "+Ctrl"
         End If
         If (key_Hot And Keys.Alt) = Keys.Alt Then
-            hote03 = hote03 & "+Alt"
+            修飾キー名 = 修飾キー名 & "+Alt"
         End If
 
-        If hote03 = "" Then
+        If 修飾キー名 = "" Then
 
         Else
             ' Drops the leading "+", e.g. "+Shift+Ctrl" becomes "Shift+Ctrl", which matches an
             ' Opt名 entry; no modifiers leaves "", the first entry.
-            hote03 = Mid(hote03, 2)
+            修飾キー名 = Mid(修飾キー名, 2)
         End If
 
 
-        ComboBox_sKey.Text = hote03
+        ComboBox_sKey.Text = 修飾キー名
 
     End Sub
 

@@ -35,10 +35,10 @@ Public Class Form基本設定
 
     Private Sub 色list設定()
 
-        Dim [cstr] As String
+        Dim 種別名 As String
 
-        For Each [cstr] In [Enum].GetNames(GetType(色種別))
-            Me.ListBox色種別.Items.Add([cstr])
+        For Each 種別名 In [Enum].GetNames(GetType(色種別))
+            Me.ListBox色種別.Items.Add(種別名)
         Next
 
     End Sub
@@ -82,19 +82,19 @@ Public Class Form基本設定
 
 
         If Me.ListBox色種別.SelectedIndex = -1 Then Exit Sub
-        Dim with1 = Me.ColorDialog1
+        Dim cd = Me.ColorDialog1
 
-        with1.Color = Me.Panel色表現.BackColor
-        with1.FullOpen = True
-        with1.ShowDialog()
+        cd.Color = Me.Panel色表現.BackColor
+        cd.FullOpen = True
+        cd.ShowDialog()
         ' Settings are written and the menu redrawn only when the picked colour differs; Fmm must
         ' already be set by the opener or this call fails.
-        If with1.Color <> Me.Panel色表現.BackColor Then
-            Me.Panel色表現.BackColor = with1.Color
-            setting色(with1.Color)
+        If cd.Color <> Me.Panel色表現.BackColor Then
+            Me.Panel色表現.BackColor = cd.Color
+            setting色(cd.Color)
             Fmm.フォルダ読み込み_表示Dir()
         End If
-        with1 = Nothing
+        cd = Nothing
 
     End Sub
 
@@ -124,14 +124,14 @@ Public Class Form基本設定
     End Sub
 
     Private Sub Button_TextFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_TextFont.Click
-        Dim with1 = Me.FontDialog1
-        with1.Font = Me.Button_TextFont.Font
-        with1.ShowDialog()
+        Dim fd = Me.FontDialog1
+        fd.Font = Me.Button_TextFont.Font
+        fd.ShowDialog()
 
-        ' On Cancel the dialog keeps the font given at 596, so the button keeps its font.
-        Me.Button_TextFont.Font = with1.Font
+        ' On Cancel the dialog keeps the font given above, so the button keeps its font.
+        Me.Button_TextFont.Font = fd.Font
         setButton_TextFont()
-        with1 = Nothing
+        fd = Nothing
 
 
     End Sub
@@ -179,12 +179,12 @@ Public Class Form基本設定
 
     Private Sub Button_MenuFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_MenuFont.Click
 
-        Dim with1 = Me.FontDialog1
-        with1.Font = Me.Button_MenuFont.Font
-        with1.ShowDialog()
-        Me.Button_MenuFont.Font = with1.Font
+        Dim fd = Me.FontDialog1
+        fd.Font = Me.Button_MenuFont.Font
+        fd.ShowDialog()
+        Me.Button_MenuFont.Font = fd.Font
         setButton_TextFont()
-        with1 = Nothing
+        fd = Nothing
     End Sub
 
     Private Sub NumericUpDown_Menu行高_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown_Menu行高.ValueChanged
