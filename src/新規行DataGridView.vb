@@ -28,6 +28,16 @@ Public Class 新規行DataGridView
         If 追加行 IsNot Nothing AndAlso CurrentCellAddress.Y < DataSource.IndexOf(追加行) Then 空の追加行を除く()
     End Function
 
+    Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+        MyBase.OnMouseDown(e)
+        ' Mono selects the row of a clicked row header but leaves the current cell where it was, or
+        ' none; .NET makes that row the current row, as a click on one of its cells does.
+        Dim hit As HitTestInfo = HitTest(e.X, e.Y)
+        If mono AndAlso hit.Type = DataGridViewHitTestType.RowHeader Then
+            SetCurrentCellAddressCore(Math.Max(CurrentCellAddress.X, 0), hit.RowIndex, False, True, True)
+        End If
+    End Sub
+
     Protected Overrides Sub OnLeave(ByVal e As EventArgs)
         MyBase.OnLeave(e)
         空の追加行を除く()

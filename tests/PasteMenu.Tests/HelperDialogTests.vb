@@ -95,7 +95,13 @@ Public Class HelperDialogTests
                            f.DataGridView1.Focus()
                            Return f.Handle
                        End Function)
-        For Each a In {"windowfocus " & h.ToString, "keydown ctrl", "key d", "key s", "keyup ctrl"}
+        Dim header = Ui.Run(Function()  ' row 2's header: a click there makes it the row that Ctrl+V pastes before
+                                Dim r = f.DataGridView1.GetRowDisplayRectangle(2, False)
+                                Clipboard.SetText("kiwi")
+                                Return f.DataGridView1.PointToScreen(New Point(f.DataGridView1.RowHeadersWidth \ 2, r.Y + r.Height \ 2))
+                            End Function)
+        For Each a In {"windowfocus " & h.ToString, "keydown ctrl", "key d", "key s", "keyup ctrl",
+                       "mousemove " & header.X & " " & header.Y, "click 1", "key ctrl+v"}
             Process.Start("xdotool", a).WaitForExit()
             Ui.Pump(200)
         Next
@@ -103,7 +109,7 @@ Public Class HelperDialogTests
                    f.ButtonOK.PerformClick()
                    f.Close()
                End Sub)
-        Assert.Equal("A one" & vbTab & "c1" & vbCrLf & " " & vbTab & vbCrLf & "three" & vbTab & vbCrLf, f.リストdata)
+        Assert.Equal("A one" & vbTab & "c1" & vbCrLf & " " & vbTab & vbCrLf & "kiwi" & vbTab & vbCrLf & "three" & vbTab & vbCrLf, f.リストdata)
     End Sub
 
     <Fact>
