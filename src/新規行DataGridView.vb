@@ -29,6 +29,9 @@ Public Class 新規行DataGridView
     End Function
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+        ' .NET's grid leaves the current cell and edits alone on a right-button press, which opens the
+        ' menu only; Mono's begins an edit on the current cell, under which the menu's commands then act.
+        If mono AndAlso e.Button = MouseButtons.Right Then Return
         MyBase.OnMouseDown(e)
         ' Mono selects the row of a clicked row header but leaves the current cell where it was, or
         ' none; .NET makes that row the current row, as a click on one of its cells does.

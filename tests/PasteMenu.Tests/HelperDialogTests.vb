@@ -100,16 +100,22 @@ Public Class HelperDialogTests
                                 Clipboard.SetText("kiwi")
                                 Return f.DataGridView1.PointToScreen(New Point(f.DataGridView1.RowHeadersWidth \ 2, r.Y + r.Height \ 2))
                             End Function)
+        Dim cell = Ui.Run(Function()  ' row 3's value, once kiwi is pasted: a right-click there opens the menu and no edit
+                              Dim r = f.DataGridView1.GetCellDisplayRectangle(1, 3, False)
+                              Return f.DataGridView1.PointToScreen(New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
+                          End Function)
         For Each a In {"windowfocus " & h.ToString, "keydown ctrl", "key d", "key s", "keyup ctrl",
-                       "mousemove " & header.X & " " & header.Y, "click 1", "key ctrl+v"}
+                       "mousemove " & header.X & " " & header.Y, "click 1", "key ctrl+v",
+                       "mousemove " & cell.X & " " & cell.Y, "click 1", "click 3"}
             Process.Start("xdotool", a).WaitForExit()
             Ui.Pump(200)
         Next
         Ui.Run(Sub()
+                   f.S行挿入CtrlSToolStripMenuItem.PerformClick()  ' the open menu's row
                    f.ButtonOK.PerformClick()
                    f.Close()
                End Sub)
-        Assert.Equal("A one" & vbTab & "c1" & vbCrLf & " " & vbTab & vbCrLf & "kiwi" & vbTab & vbCrLf & "three" & vbTab & vbCrLf, f.リストdata)
+        Assert.Equal("A one" & vbTab & "c1" & vbCrLf & " " & vbTab & vbCrLf & "kiwi" & vbTab & vbCrLf & " " & vbTab & vbCrLf & "three" & vbTab & vbCrLf, f.リストdata)
     End Sub
 
     <Fact>
