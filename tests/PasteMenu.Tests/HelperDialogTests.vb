@@ -95,18 +95,16 @@ Public Class HelperDialogTests
                            f.DataGridView1.Focus()
                            Return f.Handle
                        End Function)
-        Dim header = Ui.Run(Function()  ' row 2's header: a click there makes it the row that Ctrl+V pastes before
-                                Dim r = f.DataGridView1.GetRowDisplayRectangle(2, False)
-                                Clipboard.SetText("kiwi")
-                                Return f.DataGridView1.PointToScreen(New Point(f.DataGridView1.RowHeadersWidth \ 2, r.Y + r.Height \ 2))
-                            End Function)
-        Dim cell = Ui.Run(Function()  ' row 3's value, once kiwi is pasted: a right-click there opens the menu and no edit
-                              Dim r = f.DataGridView1.GetCellDisplayRectangle(1, 3, False)
-                              Return f.DataGridView1.PointToScreen(New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
-                          End Function)
+        ' Row 2's header, a click on which makes it the row that Ctrl+V pastes before; then row 3's value
+        ' once kiwi is pasted, where a right-click opens the menu and no edit.
+        Dim at = Ui.Run(Function()
+                            Clipboard.SetText("kiwi")
+                            Return {f.DataGridView1.GetCellDisplayRectangle(-1, 2, False), f.DataGridView1.GetCellDisplayRectangle(1, 3, False)}.
+                                Select(Function(r) f.DataGridView1.PointToScreen(New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))).ToArray
+                        End Function)
         For Each a In {"windowfocus " & h.ToString, "keydown ctrl", "key d", "key s", "keyup ctrl",
-                       "mousemove " & header.X & " " & header.Y, "click 1", "key ctrl+v",
-                       "mousemove " & cell.X & " " & cell.Y, "click 1", "click 3"}
+                       "mousemove " & at(0).X & " " & at(0).Y, "click 1", "key ctrl+v",
+                       "mousemove " & at(1).X & " " & at(1).Y, "click 1", "click 3"}
             Process.Start("xdotool", a).WaitForExit()
             Ui.Pump(200)
         Next
