@@ -29,9 +29,13 @@ Public Class 新規行DataGridView
     End Function
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
-        ' .NET's grid leaves the current cell and edits alone on a right-button press, which opens the
-        ' menu only; Mono's begins an edit on the current cell, under which the menu's commands then act.
-        If mono AndAlso e.Button = MouseButtons.Right Then Return
+        ' .NET's grid leaves the current cell alone on a right-button press, which opens the menu only;
+        ' Mono's begins an edit on the current cell. The menu's commands rebuild or remove rows, which
+        ' Mono's grid does not follow under an open edit, so one that the user opened is committed first.
+        If mono AndAlso e.Button = MouseButtons.Right Then
+            EndEdit()
+            Return
+        End If
         MyBase.OnMouseDown(e)
         ' Mono selects the row of a clicked row header but leaves the current cell where it was, or
         ' none; .NET makes that row the current row, as a click on one of its cells does.

@@ -95,16 +95,17 @@ Public Class HelperDialogTests
                            f.DataGridView1.Focus()
                            Return f.Handle
                        End Function)
-        ' Row 2's header, a click on which makes it the row that Ctrl+V pastes before; then row 3's value
-        ' once kiwi is pasted, where a right-click opens the menu and no edit.
+        ' Row 2's header, a click on which makes it the row that Ctrl+V pastes before; then, once kiwi is
+        ' pasted, row 3's value, where x is typed, and row 2's, where a right-click opens the menu and
+        ' leaves row 3 the current row, with x in it.
         Dim at = Ui.Run(Function()
                             Clipboard.SetText("kiwi")
-                            Return {f.DataGridView1.GetCellDisplayRectangle(-1, 2, False), f.DataGridView1.GetCellDisplayRectangle(1, 3, False)}.
+                            Return {f.DataGridView1.GetCellDisplayRectangle(-1, 2, False), f.DataGridView1.GetCellDisplayRectangle(1, 3, False), f.DataGridView1.GetCellDisplayRectangle(1, 2, False)}.
                                 Select(Function(r) f.DataGridView1.PointToScreen(New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))).ToArray
                         End Function)
         For Each a In {"windowfocus " & h.ToString, "keydown ctrl", "key d", "key s", "keyup ctrl",
                        "mousemove " & at(0).X & " " & at(0).Y, "click 1", "key ctrl+v",
-                       "mousemove " & at(1).X & " " & at(1).Y, "click 1", "click 3"}
+                       "mousemove " & at(1).X & " " & at(1).Y, "click 1", "type x", "mousemove " & at(2).X & " " & at(2).Y, "click 3"}
             Process.Start("xdotool", a).WaitForExit()
             Ui.Pump(200)
         Next
@@ -113,7 +114,7 @@ Public Class HelperDialogTests
                    f.ButtonOK.PerformClick()
                    f.Close()
                End Sub)
-        Assert.Equal("A one" & vbTab & "c1" & vbCrLf & " " & vbTab & vbCrLf & "kiwi" & vbTab & vbCrLf & " " & vbTab & vbCrLf & "three" & vbTab & vbCrLf, f.リストdata)
+        Assert.Equal("A one" & vbTab & "c1" & vbCrLf & " " & vbTab & vbCrLf & "kiwi" & vbTab & vbCrLf & " " & vbTab & vbCrLf & "x" & vbTab & vbCrLf, f.リストdata)
     End Sub
 
     <Fact>
